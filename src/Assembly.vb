@@ -28,3 +28,4 @@ Imports System.Runtime.InteropServices
 '
 
 <Assembly: AssemblyVersion("2.1.3.0")> 
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
