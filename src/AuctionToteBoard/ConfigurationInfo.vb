@@ -201,6 +201,33 @@ Namespace AuctionToteBoard
 		''' <param name="_appConfig">The Configuration Object Class</param>
 		Public Sub SaveConfigInfo(ByVal _appConfig As ConfigurationInfo)
 
+			' Written in the shape that ReadConfigInfo reads back.
+			Using writer As XmlWriter = XmlWriter.Create(Application.StartupPath & "\" & DEFAULT_FILENAME, New XmlWriterSettings With {.Indent = True})
+				writer.WriteStartElement("toteConfig")
+				WritePicture(writer, "coverImage", _appConfig.CoverImage)
+				WritePicture(writer, "decisionDashboard", _appConfig.DecisionDashboard)
+				WritePicture(writer, "chatDashboard", _appConfig.ChatDashboard)
+				WriteText(writer, "auctionInfo", _appConfig.AuctionInfo)
+				WriteText(writer, "auctionDate", _appConfig.AuctionDate)
+				writer.WriteEndElement()
+			End Using
+
+		End Sub
+
+		Private Shared Sub WritePicture(ByVal writer As XmlWriter, ByVal name As String, ByVal picture As DynamicControls.PictureBoxExt)
+			writer.WriteStartElement(name)
+			writer.WriteElementString("left", CStr(picture.Location.X))
+			writer.WriteElementString("top", CStr(picture.Location.Y))
+			writer.WriteElementString("height", CStr(picture.SizeHeight))
+			writer.WriteElementString("width", CStr(picture.SizeWidth))
+			writer.WriteEndElement()
+		End Sub
+
+		Private Shared Sub WriteText(ByVal writer As XmlWriter, ByVal name As String, ByVal text As DynamicControls.TextControl)
+			writer.WriteStartElement(name)
+			writer.WriteElementString("left", CStr(text.Location.X))
+			writer.WriteElementString("top", CStr(text.Location.Y))
+			writer.WriteEndElement()
 		End Sub
 
 #End Region
