@@ -1,5 +1,5 @@
 Imports System.Runtime.InteropServices
-Imports System.Management
+Imports HostServices.Management
 Imports GALRARIX.Unikeys
 
 Namespace GALRARIX.Registration
@@ -111,6 +111,14 @@ Namespace GALRARIX.Registration
 			Get
 				Dim dtNotUsed As Date = Nothing
 				Return Me.RegistrationStatusInternal(dtNotUsed, ProgramCode)
+			End Get
+		End Property
+
+		''' <summary>Check the registration status for a program code (same as RegistrationStatus)</summary>
+		''' <param name="ProgramCode">Program code to check, or if none, the highest level registered</param>
+		Default Public ReadOnly Property Item(ByVal ProgramCode As Long) As RegistrationStatusEnum
+			Get
+				Return Me.RegistrationStatus(ProgramCode)
 			End Get
 		End Property
 
@@ -340,8 +348,8 @@ Namespace GALRARIX.Registration
 		Private ReadOnly Property ComputerSerialBase() As Long
 			Get
 				Dim sBIOSSerial As String = ""
-				Dim oSystemInfo As SYSTEM_INFO
-				GetSystemInfo(oSystemInfo)
+				Dim oSystemInfo As HostServices.Kernel32.SYSTEM_INFO
+				HostServices.Kernel32.GetSystemInfo(oSystemInfo)
 
 				Dim lHash As Long = CInt(oSystemInfo.wProcessorRevision)
 				Dim bios As ManagementClass = New ManagementClass("Win32_BIOS")
@@ -452,6 +460,7 @@ Namespace GALRARIX.Registration
 		End Function
 
 		Public Enum RegistrationStatusEnum
+			Unknown = 0
 			RegisteredUnlimited = 1
 			RegisteredLimited = 2
 			RegistrationExpired = 3
@@ -753,6 +762,21 @@ ResetLastRunDate:
 			'' Init Dongle Cache Stopwatch
 			m_oDongleCacheStopwatch = New Stopwatch
 
+		End Sub
+
+		''' <summary>Sets up the registration for a program.</summary>
+		''' <param name="ProgramName">Name shown on the registration forms</param>
+		''' <param name="ProgramCode">Primary (highest level) program code, checked before lower codes</param>
+		''' <param name="WebsiteURL">Website shown on the registration forms, or empty for none</param>
+		''' <param name="ProgramVersion">Version shown on the purchase information form</param>
+		Friend Sub New(ByVal ProgramName As String, ByVal ProgramCode As Long, ByVal WebsiteURL As String, ByVal ProgramVersion As String)
+			Me.New()
+			m_sProgramName = ProgramName
+			m_lProgramCode = ProgramCode
+			m_sWebsiteURL = WebsiteURL
+			m_sProgramVersion = ProgramVersion
+			m_oUnlicensedNoticeContainers = New List(Of ContainerControl)
+			Me.AddLowerProgramCode(ProgramCode)
 		End Sub
 
 #End Region
