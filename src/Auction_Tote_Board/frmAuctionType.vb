@@ -46,6 +46,7 @@ Friend Class frmAuctionType
     End Sub
 
     Private Sub dgvItems_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvItems.CellClick
+        If e.RowIndex < 0 Then Exit Sub
         'get current row index and column clicked on
         Dim RowIndex As Long = dgvItems.SelectedRows.Item(0).Index
         Dim ColumnClicked As String = dgvItems.Columns.Item(e.ColumnIndex).Name

@@ -55,14 +55,14 @@ Friend Class frmCharsEdit
         Dim ColumnClicked As String = dgvItems.Columns.Item(e.ColumnIndex).Name
 
         If ColumnClicked = "Edit" Then
-            Dim ACh As AChar = mChars.CharsList.Item(RowIndex)
+            Dim ACh As AChar = mChars.CharsListSorted.Item(RowIndex)
             Dim NewText As String = InputBox("Characteric text:", , ACh.CharText)
             ' An empty answer, including Cancel, leaves the text unchanged.
             If Not NewText = "" Then ACh.CharText = NewText
             LoadChars()
         ElseIf ColumnClicked = "Delete" Then
             If MsgBox("Are you sure you want to delete this characteristic?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                mChars.CharsList.RemoveAt(RowIndex)
+                mChars.CharsList.Remove(mChars.CharsListSorted.Item(RowIndex))
                 LoadChars()
             End If
         End If
