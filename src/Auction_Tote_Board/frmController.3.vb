@@ -603,7 +603,7 @@ Partial Friend Class frmController
 
         ' Each change in an interval box is written to the registry, and the increments are
         ' recalculated at once.
-        SBOptions.Text(TextOptionName) = PriceString
+        SBOptions.Text(TextOptionName) = ValidatedString
         SBOptions.SaveToRegistry(g_unnmAT.PublicName)
         frmScoreboard.UpdateIncrements()
     End Sub

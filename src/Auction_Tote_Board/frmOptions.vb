@@ -274,7 +274,7 @@ Friend Class frmOptions
         ChangedTextBox.SelectionLength = SelectionLength
 
         ' Save the text into the option.
-        PageOptionStore.Text(TextOptionName) = ChangingText
+        PageOptionStore.Text(TextOptionName) = ValidatedText
     End Sub
     ''' <summary>
     ''' Set only while this form rewrites an increment box's text.

@@ -344,7 +344,7 @@ Friend Class frmScoreboard
 
     '*************************************************************
     Friend Sub ClearItem()
-        Dim CurAuctionItem As AuctionItem = ClearAuctionItem()
+        CurrentAuctionItem = ClearAuctionItem()
         SoldOption = SoldOptionEnum.None
         UpdateScreenFromCurrentAuctionItem(True)
     End Sub
