@@ -8,9 +8,8 @@ Friend Class frmAuctionList
 
     Private Const cListExtension As String = ".AuctionList"
 
-    Private Sub frmAuctionList_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        ' The default instance is shown again each time, so the lists are reloaded on every show.
-        If Me.Visible Then LoadAuctionLists()
+    Private Sub frmAuctionList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadAuctionLists()
     End Sub
 
     Private Sub LoadAuctionLists()
