@@ -82,4 +82,45 @@ Public Class AuctionListTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AuctionListFormOpensAndClosesAList()
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "AuctionLists" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Dir)
+        AuctionListsDir = Dir
+        CharsDir = Dir
+        Try
+            Dim Chars As New ACharsList With {.ListName = "Cattle"}
+            Chars.Add(New AChar With {.CharText = "Bred"})
+            SaveCharacteristics(Chars, True)
+            CurrentAuctionList = New AuctionList With {.ListName = "Spring Sale", .AuctionType = "Cattle"}
+            CurrentAuctionListDirAndFileName = Dir & "Spring Sale.AuctionList"
+            SaveAuctionList()
+            CurrentAuctionList = Nothing
+            CurrentAuctionListDirAndFileName = ""
+
+            Using Form As New frmAuctionList
+                Form.Show()
+                Assert.False(Form.btnCloseList.Enabled)
+                Form.lstAuctionLists.SelectedItem = "Spring Sale"
+                Form.btnOpen.PerformClick()
+                Assert.Equal(DialogResult.OK, Form.DialogResult)
+            End Using
+            Assert.Equal(Dir & "Spring Sale.AuctionList", CurrentAuctionListDirAndFileName)
+            Assert.Equal("Spring Sale", CurrentAuctionList.ListName)
+            Assert.True(CurrentAuctionChars.CharsContainChar(New AChar With {.CharText = "Bred"}))
+
+            Using Form As New frmAuctionList
+                Form.Show()
+                Form.btnCloseList.PerformClick()
+                Assert.Equal(DialogResult.OK, Form.DialogResult)
+            End Using
+            Assert.Equal("", CurrentAuctionListDirAndFileName)
+            Assert.Null(CurrentAuctionList)
+        Finally
+            CurrentAuctionList = Nothing
+            CurrentAuctionListDirAndFileName = ""
+            Directory.Delete(Dir, True)
+        End Try
+    End Sub
+
 End Class
