@@ -132,6 +132,20 @@ Partial Friend Class DiamondField
 
     End Sub
 
+    ''' <summary>
+    ''' Left base at the left, the top base half a step up and right, and the right base a full step
+    ''' right, each BaseSize square, inside the padding.
+    ''' </summary>
+    Private Sub UpdateSize()
+        Dim lStep As Integer = CInt((m_lBaseSize + m_lBaseSpacing) \ 2)
+        Dim lSize As Integer = CInt(m_lBaseSize)
+        ds3.Bounds = New Rectangle(Padding.Left, Padding.Top + lStep, lSize, lSize)
+        ds2.Bounds = New Rectangle(Padding.Left + lStep, Padding.Top, lSize, lSize)
+        ds1.Bounds = New Rectangle(Padding.Left + lStep * 2, Padding.Top + lStep, lSize, lSize)
+        m_oControlSize = New Size(ds1.Right + Padding.Right, ds1.Bottom + Padding.Bottom)
+        UpdateControlSize()
+    End Sub
+
     Private Sub UpdateControlSize()
         ' The flag stops the SizeChanged handler from re-entering while Size is assigned here.
         m_UpdatingSize = True

@@ -17,6 +17,11 @@ Partial Class PowerPointSlides
         Private WithEvents BWHideWindow As BackgroundWorker
         Public Slide As Object
 
+        Public Sub New(ByVal TheForm As Form, ByVal SlideShow As PowerPointSlides)
+            mForm = TheForm
+            PowerPointSlideShow = SlideShow
+        End Sub
+
         ''' <summary>
         ''' Hides synchronously, so the show has exited before this entry leaves the list. When the
         ''' last window closes, PowerPoint itself is quit.

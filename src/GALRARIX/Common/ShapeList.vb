@@ -458,7 +458,7 @@ Namespace GALRARIX.Common
     End Class
 #End Region
 #Region " Private Types "
-    Private m_oShapes As List(Of ShapeListShape)
+    Private m_oShapes As New List(Of ShapeListShape)
 #End Region
 #Region " Private Member Variables "
     Private m_lSizeMode As SizeModeEnum
@@ -499,6 +499,26 @@ Namespace GALRARIX.Common
     ''' The equality check ends the SizeChanged and UpdateControlSize round trip once the size
     ''' matches.
     ''' </summary>
+    ''' <summary>
+    ''' Lays the lamps out in a row inside the padding, spaced by ShapeSpacingPercent of a lamp's width.
+    ''' ResizeControl keeps ShapeSize and fits the control around the lamps; ResizeShapes fits the
+    ''' lamps into the control's size.
+    ''' </summary>
+    Private Sub UpdateSize()
+      Me.UpdateShapeCount()
+      Dim lCount As Integer = Me.m_oShapes.Count
+      Dim oSize As Size = Me.m_oShapeSize
+      If Me.m_lSizeMode = SizeModeEnum.ResizeShapes AndAlso lCount > 0 Then
+        oSize = New Size(CInt((Me.Width - Me.Padding.Horizontal) / (lCount + (lCount - 1) * Me.m_lShapeSpacingPercent / 100)), Me.Height - Me.Padding.Vertical)
+      End If
+      Dim lSpacing As Integer = CInt(oSize.Width * Me.m_lShapeSpacingPercent / 100)
+      For Index As Integer = 0 To lCount - 1
+        Me.m_oShapes(Index).Bounds = New Rectangle(Me.Padding.Left + Index * (oSize.Width + lSpacing), Me.Padding.Top, oSize.Width, oSize.Height)
+        Me.m_oShapes(Index).Visible = True
+      Next
+      Me.m_oControlSize = New Size(Me.Padding.Horizontal + lCount * oSize.Width + Math.Max(lCount - 1, 0) * lSpacing, Me.Padding.Vertical + oSize.Height)
+      If Me.m_lSizeMode = SizeModeEnum.ResizeControl Then Me.UpdateControlSize()
+    End Sub
     Private Sub UpdateControlSize()
       If Me.Size = Me.m_oControlSize Then
         Exit Sub
@@ -694,8 +714,7 @@ Namespace GALRARIX.Common
     ''' Children are not scaled by the framework because ScaleControl already scales ShapeSize and
     ''' the lamps are sized from it; scaling them again would apply the factor twice.
     ''' </summary>
-    Protected Overloads Overrides ReadOnly Property ScaleChildren() As Boolean _
-        Implements CommonInterfaces.ISkipChildControls.ScaleChildren
+    Protected Overloads Overrides ReadOnly Property ScaleChildren() As Boolean
       Get
         Return False
       End Get

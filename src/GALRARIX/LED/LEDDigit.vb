@@ -386,6 +386,26 @@ Friend Class LEDDigit
             DrawSegmentsForText()
         End Sub
 
+        ''' <summary>
+        ''' Fills one segment in ForeColor: WHSize long and 2 * ThickH + 1 thick, pointed at both ends,
+        ''' centred on the line that starts at (X, Y) and runs across or down.
+        ''' </summary>
+        Private Sub DrawSegment(ByVal X As Integer, ByVal Y As Integer, ByVal o As OrientationEnum)
+            Dim lAlong() As Integer = {1, 1 + ThickH, WHSize - ThickH, WHSize, WHSize - ThickH, 1 + ThickH}
+            Dim lAcross() As Integer = {0, -ThickH, -ThickH, 0, ThickH, ThickH}
+            Dim oPoints(5) As Point
+            For i As Integer = 0 To 5
+                If o = OrientationEnum.Horizontal Then
+                    oPoints(i) = New Point(XOffset + X + lAlong(i), YOffset + Y + lAcross(i))
+                Else
+                    oPoints(i) = New Point(XOffset + X + lAcross(i), YOffset + Y + lAlong(i))
+                End If
+            Next
+            Using oBrush As New SolidBrush(ForeColor)
+                Graphics.FillPolygon(oBrush, oPoints)
+            End Using
+        End Sub
+
         Protected Overrides Sub DS(ByVal Segment As Integer, ByVal IsOn As Boolean)
             ' Segments that are off draw nothing, so the control's background shows in their
             ' place.

@@ -218,7 +218,7 @@ Friend Class LEDNumber
     ''' </summary>
     '''<value>Boolean</value>
     ''' <returns>Boolean</returns>
-    Protected Overrides ReadOnly Property ScaleChildren As Boolean Implements GALRARIX.CommonInterfaces.ISkipChildControls.ScaleChildren
+    Protected Overrides ReadOnly Property ScaleChildren As Boolean
         Get
             ' Returning False keeps automatic scaling away from the digit children, since
             ' ScaleControl handles it through the sizing properties.

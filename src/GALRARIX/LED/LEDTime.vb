@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports System.Windows.Forms
+Imports ComponentModel = System.ComponentModel
 
 Namespace GALRARIX.LED
 
@@ -249,7 +249,7 @@ Namespace GALRARIX.LED
             End Set
         End Property
 
-        Protected Overrides ReadOnly Property ScaleChildren() As Boolean Implements CommonInterfaces.ISkipChildControls.ScaleChildren
+        Protected Overrides ReadOnly Property ScaleChildren() As Boolean
             Get
                 Return False
             End Get

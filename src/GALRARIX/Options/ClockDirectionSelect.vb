@@ -69,6 +69,14 @@ Friend Class ClockDirectionSelect
     ''' <summary>
     ''' Setting Size raises SizeChanged again; the flag stops that handler from re-entering here.
     ''' </summary>
+    Private Sub UpdateSize()
+        ' The label is centred on the box, which starts after a label column LabelWidth wide.
+        lblName.Top = (cboSetting.Height - lblName.Height) \ 2
+        cboSetting.Bounds = New Rectangle(CInt(m_lLabelWidth), 0, CInt(m_lBoxWidth), cboSetting.Height)
+        m_oControlSize = New Size(cboSetting.Right, cboSetting.Height)
+        UpdateControlSize()
+    End Sub
+
     Private Sub UpdateControlSize()
         m_ChangingSize = True
         Me.Size = m_oControlSize

@@ -54,6 +54,13 @@ Friend Class ColorSelect
             ColorChanged(cdColor.Color)
         End If
     End Sub
+    Private Sub UpdateSize()
+        ' The name on top, the colour box and the Change button in a row under it.
+        picColor.Top = lblName.Bottom + 3
+        cmdChange.Location = New Point(picColor.Right + 6, picColor.Top)
+        m_oCurrentSize = New Size(Math.Max(lblName.Right, cmdChange.Right), Math.Max(picColor.Bottom, cmdChange.Bottom))
+        UpdateControlSize()
+    End Sub
     Private Sub UpdateControlSize()
         ' The flag tells ColorSelect_SizeChanged that this resize comes from here, so it does not
         ' call back in.
@@ -100,7 +107,7 @@ Friend Class ColorSelect
     ''' Returning False stops the framework from scaling the children a second time on top of
     ''' ScaleControl.
     ''' </summary>
-    Protected Overrides ReadOnly Property ScaleChildren() As Boolean Implements CommonInterfaces.ISkipChildControls.ScaleChildren
+    Protected Overrides ReadOnly Property ScaleChildren() As Boolean
         Get
             Return False
         End Get

@@ -60,6 +60,13 @@ Friend Class DigitTypeSelect
             UpdateSize()
         End Set
     End Property
+    Private Sub UpdateSize()
+        ' The name over the list, BoxWidth wide, and the preview digit to the right of both.
+        cboSetting.Bounds = New Rectangle(cboSetting.Left, lblName.Bottom + 3, CInt(m_lBoxWidth), cboSetting.Height)
+        ledPreview.Left = Math.Max(lblName.Right, cboSetting.Right) + 6
+        m_oControlSize = New Size(ledPreview.Right, Math.Max(cboSetting.Bottom, ledPreview.Bottom))
+        UpdateControlSize()
+    End Sub
     Private Sub UpdateControlSize()
         m_ChangingSize = True
         Me.Size = m_oControlSize
@@ -133,7 +140,7 @@ Friend Class DigitTypeSelect
         MyBase.ScaleControl(factor, specified And BoundsSpecified.Location)
         UpdateSize()
     End Sub
-    Protected Overrides ReadOnly Property ScaleChildren() As Boolean Implements CommonInterfaces.ISkipChildControls.ScaleChildren
+    Protected Overrides ReadOnly Property ScaleChildren() As Boolean
         Get
             Return False
         End Get

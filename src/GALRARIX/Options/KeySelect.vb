@@ -309,7 +309,7 @@ Friend Class KeySelect
     ''' <summary>
     ''' False so the base does not scale the children again on top of ScaleControl.
     ''' </summary>
-    Protected Overrides ReadOnly Property ScaleChildren() As Boolean Implements CommonInterfaces.ISkipChildControls.ScaleChildren
+    Protected Overrides ReadOnly Property ScaleChildren() As Boolean
         Get
             Return False 'No matter what, the children will be sized correctly, or they will take up VERY many resources...
         End Get

@@ -122,6 +122,20 @@ Partial Friend Class MediaSelect
         MaxSize.Height = Math.Max(Size1.Height, Size2.Height)
     End Function
 
+    ''' <summary>
+    ''' The name sits on top; the file name and the buttons follow it in one row, 6 apart.
+    ''' </summary>
+    Private Sub UpdateSize()
+        Dim lX As Integer = lblFile.Left
+        m_oCurrentSize = New Size(lblName.Right, lblName.Bottom)
+        For Each oCtrl As Control In New Control() {lblFile, cmdPlay, cmdChange, cmdDefault, cmdClear}
+            oCtrl.Location = New Point(lX, lblName.Bottom)
+            lX = oCtrl.Right + 6
+            m_oCurrentSize = MaxSize(m_oCurrentSize, New Size(oCtrl.Right, oCtrl.Bottom))
+        Next
+        UpdateControlSize()
+    End Sub
+
     Private Sub UpdateControlSize()
         ' This guard stops MediaSelect_SizeChanged from reacting to the resize made here.
         m_ChangingSize = True

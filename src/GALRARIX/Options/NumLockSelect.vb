@@ -58,6 +58,14 @@ Partial Class NumLockSelect
             UpdateSize()
         End Set
     End Property
+    Private Sub UpdateSize()
+        ' The label is centred on the box, which starts after a label column LabelWidth wide.
+        lblName.Top = (cboSetting.Height - lblName.Height) \ 2
+        cboSetting.Bounds = New Rectangle(CInt(m_lLabelWidth), 0, CInt(m_lBoxWidth), cboSetting.Height)
+        m_oControlSize = New Size(cboSetting.Right, cboSetting.Height)
+        UpdateControlSize()
+    End Sub
+
     Private Sub UpdateControlSize()
         ' Setting Size raises SizeChanged, and the flag stops that handler from coming back here.
         m_ChangingSize = True

@@ -98,6 +98,15 @@ Namespace GALRARIX.Options
     ''' </summary>
     Private m_ChangingSize As Boolean
 
+    Private Sub UpdateSize()
+        ' The name on top, the picture under it, and Change above Clear to its right.
+        picPicture.Top = lblName.Bottom + 3
+        cmdChange.Location = New Point(picPicture.Right + 6, picPicture.Top)
+        cmdClear.Location = New Point(cmdChange.Left, cmdChange.Bottom + 6)
+        m_oCurrentSize = New Size(Math.Max(lblName.Right, Math.Max(cmdChange.Right, cmdClear.Right)), Math.Max(picPicture.Bottom, cmdClear.Bottom))
+        UpdateControlSize()
+    End Sub
+
     Private Sub UpdateControlSize()
         m_ChangingSize = True
         Me.Size = m_oCurrentSize

@@ -1,5 +1,5 @@
 Namespace GALRARIX.Options
-<Global.System.ComponentModel.DesignerGenerated()> _
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class SoundSelect
     Inherits System.Windows.Forms.UserControl
 

@@ -21,7 +21,7 @@ Friend Class SoundSelect
     Private m_Playing As Boolean
     Private m_oCurrentSize As Size
     Private m_oScaleFactor As SizeF
-    Private m_oPlaySound As PlaySound
+    Private m_oPlaySound As New PlaySound
 
 #Region "Public interface"
 
@@ -117,6 +117,20 @@ Friend Class SoundSelect
         lRet.Height = Math.Max(Size1.Height, Size2.Height)
         Return lRet
     End Function
+
+    ''' <summary>
+    ''' The name sits on top; the file name and the buttons follow it in one row, 6 apart.
+    ''' </summary>
+    Private Sub UpdateSize()
+        Dim lX As Integer = lblFile.Left
+        m_oCurrentSize = New Size(lblName.Right, lblName.Bottom)
+        For Each oCtrl As Control In New Control() {lblFile, cmdPlay, cmdChange, cmdDefault, cmdClear}
+            oCtrl.Location = New Point(lX, lblName.Bottom)
+            lX = oCtrl.Right + 6
+            m_oCurrentSize = MaxSize(m_oCurrentSize, New Size(oCtrl.Right, oCtrl.Bottom))
+        Next
+        UpdateControlSize()
+    End Sub
 
     Private Sub UpdateControlSize()
         m_ChangingSize = True

@@ -190,6 +190,19 @@ Friend Class TimeSelect
 
     ' ------------------------------------------------------------------------
 
+    ''' <summary>
+    ''' Rebuilds the time from the visible boxes, the reverse of UpdateTime.
+    ''' </summary>
+    Private Sub RecalcTime()
+        Dim lTicks As Long = 0
+        If m_lMaxHours > 0L Then lTicks += CLng(Me.nudHours.Value) * TimeSpan.TicksPerHour
+        If m_lMaxMinutes > 0L Then lTicks += CLng(Me.nudMinutes.Value) * TimeSpan.TicksPerMinute
+        If m_dMaxSeconds > 0@ Then lTicks += CLng(Me.nudSeconds.Value * TimeSpan.TicksPerSecond)
+        m_oTime = New TimeSpan(lTicks)
+    End Sub
+
+    ' ------------------------------------------------------------------------
+
     Private Sub UpdateTime()
 
         Dim lTime As Long
@@ -501,7 +514,7 @@ Friend Class TimeSelect
 
     ' ------------------------------------------------------------------------
 
-    Protected Overrides ReadOnly Property ScaleChildren() As Boolean Implements CommonInterfaces.ISkipChildControls.ScaleChildren
+    Protected Overrides ReadOnly Property ScaleChildren() As Boolean
         Get
             ' Children are already scaled in ScaleControl; returning True would let the base class
             ' scale them as well.
