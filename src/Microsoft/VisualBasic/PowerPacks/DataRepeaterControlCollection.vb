@@ -2,7 +2,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
 	''' <summary>
 	''' Only DataRepeaterItem children are accepted; any other control is refused in Add.
 	''' </summary>
-	<Runtime.InteropServices.ComVisible(False)> _
+	<Global.System.Runtime.InteropServices.ComVisible(False)> _
 	Friend Class DataRepeaterControlCollection
 
         Inherits Control.ControlCollection
