@@ -1,0 +1,190 @@
+Imports Auction_Tote_Board
+
+''' <summary>
+''' Drives the board and controller through their default instances, as the program joins them.
+''' The board's Load (registration, registry) is not run: the options these jobs read are added here.
+''' </summary>
+Public Class ProgramTests
+    Implements IDisposable
+
+    Private ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "ToteBoard" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+    Private ReadOnly Board As frmScoreboard = My.MyProject.Forms.frmScoreboard
+    Private ReadOnly Controller As frmController = My.MyProject.Forms.frmController
+
+    Public Sub New()
+        Directory.CreateDirectory(TempDir)
+        CharsDir = TempDir
+        CloseList()
+        For Each Opt In {"ShowAsk=0", "ShowSold=1", "PriceImmediately=1", "IncrementSource=Options", "Key Increment Value 2=50", "IncrementInterval3=5"}
+            SBOptions.TextAdd(Opt.Split("="c)(0), Opt.Split("="c)(1))
+        Next
+        SBOptions.KeyAdd("Previous Bid", Keys.PageDown)
+        SBOptions.KeyAdd("Next Bid", Keys.PageUp)
+        SBOptions.KeyAdd("Next Item", Keys.Home)
+        SBOptions.KeyAdd("Sold Item", Keys.S)
+        SBOptions.KeyAdd("Key Increment 2", Keys.W)
+        Board.ShowNewItemFromCurrentAuctionItem()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseList()
+        Directory.Delete(TempDir, True)
+    End Sub
+
+    Private Sub CloseList()
+        CurrentAuctionList = Nothing
+        CurrentAuctionListDirAndFileName = ""
+        CurrentAuctionItemIndex = -1
+    End Sub
+
+    Private Function OpenList(ParamArray Lots As String()) As AuctionList
+        CurrentAuctionList = New AuctionList With {.ListName = "Spring", .AuctionTitle = "Spring Sale", .LotText = "HIP", .AuctionType = "Horses"}
+        For Each Lot In Lots
+            CurrentAuctionList.AuctionItems.Add(New AuctionItem With {.Lot = Lot, .StartPrice = 10})
+        Next
+        CurrentAuctionListDirAndFileName = TempDir & "Spring.AuctionList"
+        CurrentAuctionItemIndex = 0
+        Return CurrentAuctionList
+    End Function
+
+    <Fact>
+    Public Sub NewLotIsEnteredIntoTheOpenListAndShownOnBothWindows()
+        OpenList("1", "2")
+        CurrentAuctionChars = New ACharsList With {.ListName = "Horses"}
+        CurrentAuctionChars.Add(New AChar With {.CharText = "Gelding"})
+        Dim Dialog As frmNewItem = My.MyProject.Forms.frmNewItem
+        Dim Fill As EventHandler = Sub()
+                                       Dialog.txtLot.Text = "1A"
+                                       Dialog.txtPrice.Text = "2x5"
+                                       Dialog.txtPrice.Text = "25"
+                                       Dialog.clbChars.SetItemChecked(0, True)
+                                       Dialog.DialogResult = DialogResult.OK
+                                   End Sub
+        AddHandler Dialog.Shown, Fill
+        Try
+            Board.NewItem()
+        Finally
+            RemoveHandler Dialog.Shown, Fill
+        End Try
+
+        Assert.Equal(3, CurrentAuctionList.AuctionItems.Count)
+        Assert.Equal(1, CurrentAuctionItemIndex)
+        Assert.Equal("1A", CurrentAuctionList.AuctionItems(1).Lot)
+        Assert.Equal("Gelding", CurrentAuctionList.AuctionItems(1).Chars.CharsList(0).CharText)
+        Assert.Equal(25D, Board.CurrentBid)
+        Assert.Equal("1A", Board.lblLot.Text)
+        Assert.Equal("Gelding", Board.lblChars.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PriceTypedInTheFieldIsValidatedAndShown()
+        Controller.txtPrice.Text = "1250"
+        Assert.Equal(1250D, Board.CurrentBid)
+        Assert.Equal("1", Controller.txtPrice4.Text)
+        Assert.Equal("0", Controller.txtPrice1.Text)
+        Controller.txtPrice.Text = "12a50"
+        Assert.Equal("1250", Controller.txtPrice.Text)
+        Controller.txtPrice.Text = "12.5"
+        Assert.Equal(12.5D, Board.CurrentBid)
+
+        Assert.Equal(1234567D, Board.RestrainToMaxPrice(1234567.89D))
+        Dim OverMax As Boolean
+        Assert.Equal(99999999D, Board.RestrainToMaxPrice(123456789D, OverMax))
+        Assert.True(OverMax)
+    End Sub
+
+    <Fact>
+    Public Sub IncrementsComeFromOptionsOrFromTheChosenInterval()
+        Board.UpdatePrice("100")
+        Board.IncrementPrice2()
+        Assert.Equal(150D, Board.CurrentBid)
+
+        SBOptions.Text("IncrementSource") = "Interval3"
+        Board.IncrementPrice2()
+        Assert.Equal(160D, Board.CurrentBid)
+    End Sub
+
+    <Fact>
+    Public Sub BidAfterSteppingBackDropsTheLaterBids()
+        For Each Bid In {"100", "200", "300"}
+            Board.UpdatePrice(Bid)
+        Next
+        Board.PreviousBid()
+        Board.PreviousBid()
+        Assert.Equal(100D, Board.CurrentBid)
+        Board.UpdatePrice("150")
+        Assert.False(Controller.btnNextBid.Enabled)
+        Board.PreviousBid()
+        Board.NextBid()
+        Assert.Equal(150D, Board.CurrentBid)
+    End Sub
+
+    <Fact>
+    Public Sub KeysRunTheirActions()
+        Board.UpdatePrice("100")
+        Board.frmScoreboard_KeyDown(Controller, New KeyEventArgs(Keys.W))
+        Assert.Equal(150D, Board.CurrentBid)
+        Board.frmScoreboard_KeyDown(Controller, New KeyEventArgs(Keys.PageDown))
+        Assert.Equal(100D, Board.CurrentBid)
+        Board.frmScoreboard_KeyDown(Controller, New KeyEventArgs(Keys.PageUp))
+        Assert.Equal(150D, Board.CurrentBid)
+        Board.frmScoreboard_KeyDown(Controller, New KeyEventArgs(Keys.S))
+        Assert.Equal("SOLD", Board.lblSold.Text)
+
+        OpenList("1", "2")
+        Board.frmScoreboard_KeyDown(Controller, New KeyEventArgs(Keys.Home))
+        Assert.Equal(1, CurrentAuctionItemIndex)
+    End Sub
+
+    <Fact>
+    Public Sub StepsStopAtEitherEndOfTheList()
+        PreviousAuctionItem()
+        NextAuctionItem()
+        Assert.Equal(-1, CurrentAuctionItemIndex)
+
+        OpenList("7", "8")
+        PreviousAuctionItem()
+        Assert.Equal(0, CurrentAuctionItemIndex)
+        NextAuctionItem()
+        NextAuctionItem()
+        Assert.Equal(1, CurrentAuctionItemIndex)
+        Assert.Equal("8", Board.lblLot.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ListIsSavedAndReadBack()
+        Dim List As AuctionList = OpenList("12A", "13")
+        List.AuctionItems(0).Description = "Bay mare <5 yrs>"
+        List.AuctionItems(0).StartPrice = 1250.5D
+        List.AuctionItems(0).Chars.ListName = "Horses"
+        List.AuctionItems(0).Chars.Add(New AChar With {.CharText = "In foal"})
+        SaveAuctionList()
+
+        Dim Read As AuctionList = ReadAuctionList(CurrentAuctionListDirAndFileName)
+        Assert.Equal({"Spring", "Spring Sale", "HIP", "Horses"}, {Read.ListName, Read.AuctionTitle, Read.LotText, Read.AuctionType})
+        Assert.Equal(2, Read.AuctionItems.Count)
+        Dim Item As AuctionItem = Read.AuctionItems(0)
+        Assert.Equal({"12A", "Bay mare <5 yrs>", "Horses", "In foal"}, {Item.Lot, Item.Description, Item.Chars.ListName, Item.Chars.CharsList.Single().CharText})
+        Assert.Equal(1250.5D, Item.StartPrice)
+        Assert.Equal("13", Read.AuctionItems(1).Lot)
+    End Sub
+
+    <Fact>
+    Public Sub CharacteristicsAreSavedAndReadBackByAuctionType()
+        SaveDefaultCharacteristicsList()
+        Assert.Equal({"Other Auction"}, AuctionTypes())
+
+        Dim Chars As New ACharsList With {.ListName = "Horses"}
+        Chars.Add(New AChar With {.CharText = "Gelding"})
+        Chars.Add(New AChar With {.CharText = "Cribber"})
+        SaveCharacteristics(Chars, True)
+        SaveCharacteristics(New ACharsList With {.ListName = "Horses"}, False)
+
+        Dim Read As ACharsList = AuctionCharsFromAuctionType("Horses")
+        Assert.Equal("Horses", Read.ListName)
+        Assert.Equal({"Cribber", "Gelding"}, Read.CharsListSorted.Select(Function(C) C.CharText))
+        Assert.True(AuctionTypeAlreadyExist("horses"))
+        Assert.Equal({"Horses", "Other Auction"}, AuctionTypes())
+    End Sub
+
+End Class
