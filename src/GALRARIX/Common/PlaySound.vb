@@ -20,7 +20,8 @@ Friend Class PlaySound
             m_oSoundPlayer = New SoundPlayer()
             Try
                 m_oSoundPlayer.SoundLocation = Value
-                m_oSoundPlayer.LoadAsync()
+                ' Loaded here, not on a worker thread, so a missing file fails into the Catch below.
+                m_oSoundPlayer.Load()
             Catch ex As Exception
             ' always fail silently
 

@@ -16,10 +16,15 @@ Friend Module RichTextBoxExtensions
         Dim lSelLength As Integer = TheRichTextBox.SelectionLength
         Dim lStart As Integer = 0
         For i As Integer = 0 To sLines.Length - 1
-            ' Each line prints in the font and colour of its first character.
-            TheRichTextBox.Select(lStart, 1)
-            oFonts(i) = If(TheRichTextBox.SelectionFont, TheRichTextBox.Font)
-            oColors(i) = TheRichTextBox.SelectionColor
+            ' Each line prints in the font and colour of its first character; an empty line in the
+            ' box's own.
+            oFonts(i) = TheRichTextBox.Font
+            oColors(i) = TheRichTextBox.ForeColor
+            If sLines(i) <> "" Then
+                TheRichTextBox.Select(lStart, 1)
+                oFonts(i) = If(TheRichTextBox.SelectionFont, oFonts(i))
+                oColors(i) = TheRichTextBox.SelectionColor
+            End If
             lStart += sLines(i).Length + 1
         Next
         TheRichTextBox.Select(lSelStart, lSelLength)
