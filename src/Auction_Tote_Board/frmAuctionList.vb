@@ -9,6 +9,9 @@ Friend Class frmAuctionList
     Private Const cListExtension As String = ".AuctionList"
 
     Private Sub frmAuctionList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The default instance is shown again and again: closing it from its title bar must not
+        ' return the OK of an earlier showing.
+        Me.DialogResult = Windows.Forms.DialogResult.None
         LoadAuctionLists()
     End Sub
 

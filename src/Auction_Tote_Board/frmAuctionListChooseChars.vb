@@ -13,6 +13,8 @@ Friend Class frmAuctionListChooseChars
 
         ' Reset the red warning left by an earlier empty OK.
         lblCharacteristics.ForeColor = Color.Black
+        ' Closing from the title bar must not return the OK or Retry of an earlier call.
+        Me.DialogResult = Windows.Forms.DialogResult.None
 
         ' Load the user-defined Auction Types.
         LoadAuctionTypes()
