@@ -86,6 +86,7 @@ Public Class AuctionListTests
     Public Sub AuctionListFormOpensAndClosesAList()
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "AuctionLists" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(Dir)
+        Dim OldListsDir As String = AuctionListsDir, OldCharsDir As String = CharsDir
         AuctionListsDir = Dir
         CharsDir = Dir
         Try
@@ -119,6 +120,8 @@ Public Class AuctionListTests
         Finally
             CurrentAuctionList = Nothing
             CurrentAuctionListDirAndFileName = ""
+            AuctionListsDir = OldListsDir
+            CharsDir = OldCharsDir
             Directory.Delete(Dir, True)
         End Try
     End Sub
