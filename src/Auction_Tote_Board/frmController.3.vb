@@ -476,9 +476,9 @@ Partial Friend Class frmController
                 btnItemPrev.Visible = True
 
                 ' The index is reset before the redraw so the board shows the first item of the
-                ' newly chosen list.
+                ' newly chosen list, with the bids and sold state of the previous lot cleared.
                 CurrentAuctionItemIndex = 0
-                frmScoreboard.UpdateScreenFromCurrentAuctionItem(True)
+                frmScoreboard.ShowNewItemFromCurrentAuctionItem()
                 lblAuctionListName.Text = CurrentAuctionList.ListName
             Else
                 ' An empty file name means no list is selected, so item navigation is hidden and
