@@ -395,7 +395,7 @@ Namespace GALRARIX.Registration
 
 			'' show startup form
 			Dim frm As New StartUp(Me)
-			frm.ShowDialog()
+			ShowModal(frm)
 			Dim eReturn As StartUp.UserActionEnum = CType(frm.UserAction, StartUp.UserActionEnum)
 			frm.Dispose()
 			Select Case eReturn
@@ -431,7 +431,7 @@ Namespace GALRARIX.Registration
 			Me.m_bInVerifyRegDuringRun = True
 			Dim oDisplayedNoticeInfos As List(Of UnlicensedNoticeInfo) = UnlicensedNoticesShow()
 			Dim frm As New DuringRun(Me, LockSeconds, ProgramCode, FeaturesNotPurchasedMessages, AdditionalMessage)
-			frm.ShowDialog()
+			ShowModal(frm)
 			frm.Dispose()
 			UnlicensedNoticesHide(oDisplayedNoticeInfos)
 			Me.m_bInVerifyRegDuringRun = False
@@ -493,14 +493,27 @@ Namespace GALRARIX.Registration
 
 		Public Sub ShowRegInfo()
 			Dim frm As New RegInfo(Me)
-			frm.ShowDialog()
+			ShowModal(frm)
 			frm.Dispose()
 		End Sub
 
 		Public Sub ShowEnterPass()
 			Dim frm As New EnterPass(Me)
-			frm.ShowDialog()
+			ShowModal(frm)
 			frm.Dispose()
+		End Sub
+
+		''' <summary>Shows a registration form modally. These forms end by hiding, and a modal form
+		''' that hides leaves the other windows disabled under Mono, so those enabled before are enabled again.</summary>
+		Private Sub ShowModal(ByVal frm As Form)
+			Dim oEnabledForms As New List(Of Form)
+			For Each f As Form In Application.OpenForms
+				If f.Enabled Then oEnabledForms.Add(f)
+			Next
+			frm.ShowDialog()
+			For Each f As Form In oEnabledForms
+				If Not f.IsDisposed Then f.Enabled = True
+			Next
 		End Sub
 
 #End Region
