@@ -47,25 +47,32 @@ Public Class ProgramTests
         Return CurrentAuctionList
     End Function
 
+    ''' <summary>
+    ''' Runs the board's New Item; once its modal dialog is up, Answer fills and closes it.
+    ''' </summary>
+    Private Sub AnswerNewItem(ByVal Answer As Action(Of frmNewItem))
+        Dim Ticker As New Timer With {.Interval = 200}
+        AddHandler Ticker.Tick, Sub()
+                                    Ticker.Stop()
+                                    Answer(My.MyProject.Forms.frmNewItem)
+                                End Sub
+        Ticker.Start()
+        Board.NewItem()
+        Ticker.Dispose()
+    End Sub
+
     <Fact>
     Public Sub NewLotIsEnteredIntoTheOpenListAndShownOnBothWindows()
         OpenList("1", "2")
         CurrentAuctionChars = New ACharsList With {.ListName = "Horses"}
         CurrentAuctionChars.Add(New AChar With {.CharText = "Gelding"})
-        Dim Dialog As frmNewItem = My.MyProject.Forms.frmNewItem
-        Dim Fill As EventHandler = Sub()
-                                       Dialog.txtLot.Text = "1A"
-                                       Dialog.txtPrice.Text = "2x5"
-                                       Dialog.txtPrice.Text = "25"
-                                       Dialog.clbChars.SetItemChecked(0, True)
-                                       Dialog.DialogResult = DialogResult.OK
-                                   End Sub
-        AddHandler Dialog.Shown, Fill
-        Try
-            Board.NewItem()
-        Finally
-            RemoveHandler Dialog.Shown, Fill
-        End Try
+        AnswerNewItem(Sub(Dialog)
+                          Dialog.txtLot.Text = "1A"
+                          Dialog.txtPrice.Text = "2x5"
+                          Dialog.txtPrice.Text = "25"
+                          Dialog.clbChars.SetItemChecked(0, True)
+                          Dialog.DialogResult = DialogResult.OK
+                      End Sub)
 
         Assert.Equal(3, CurrentAuctionList.AuctionItems.Count)
         Assert.Equal(1, CurrentAuctionItemIndex)
@@ -74,6 +81,11 @@ Public Class ProgramTests
         Assert.Equal(25D, Board.CurrentBid)
         Assert.Equal("1A", Board.lblLot.Text)
         Assert.Equal("Gelding", Board.lblChars.Text)
+
+        ' Cancel leaves the list and the current lot as they were.
+        AnswerNewItem(Sub(Dialog) Dialog.DialogResult = DialogResult.Cancel)
+        Assert.Equal(3, CurrentAuctionList.AuctionItems.Count)
+        Assert.Equal("1A", CurrentAuctionItem.Lot)
     End Sub
 
     <Fact>

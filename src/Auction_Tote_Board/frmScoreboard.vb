@@ -274,6 +274,8 @@ Friend Class frmScoreboard
 
 
             Case SBOptions("Edit Item")
+                ' As the Edit Item button does, the lot's price becomes the one on the board.
+                CurrentAuctionItem.StartPrice = CurrentPrice()
                 EditItem()
 
 
@@ -641,6 +643,7 @@ Friend Class frmScoreboard
 #Region "Options for Scoreboard"
 
     Friend Sub NewItem()
+        Dim ShownItem As AuctionItem = CurrentAuctionItem
         If Not IsNothing(CurrentAuctionList) Then
             ' With a list loaded, a blank item is inserted directly after the current one. An
             ' index past the end is first pulled back to the last item.
@@ -655,6 +658,13 @@ Friend Class frmScoreboard
         CurrentAuctionItem = ClearAuctionItem()
         If ShowItem(ItemType.NewItem, CurrentAuctionItem) = DialogResult.OK Then
             ShowNewItemFromCurrentAuctionItem()
+        ElseIf IsNothing(CurrentAuctionList) Then
+            ' Cancel leaves the lot shown current.
+            CurrentAuctionItem = ShownItem
+        Else
+            ' Cancel takes the blank item out of the list again, so the lot shown stays current.
+            CurrentAuctionList.AuctionItems.RemoveAt(CurrentAuctionItemIndex)
+            CurrentAuctionItemIndex -= 1
         End If
     End Sub
 
