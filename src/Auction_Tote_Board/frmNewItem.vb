@@ -71,6 +71,8 @@ Friend Class frmNewItem
         End Select
 
         'show this dialog
+        ' Closing from the title bar must not return the OK of an earlier showing.
+        Me.DialogResult = Windows.Forms.DialogResult.None
         Me.ShowDialog(frmController)
 
         If Me.DialogResult = Windows.Forms.DialogResult.OK Then

@@ -11,7 +11,7 @@ Friend Module modScoreboard
 
     Friend SBOptions As New GALRARIX.Options.OptionStore
 
-    Friend MyReg As New GALRARIX.Registration.RegMain("Auction Tote Board", 1056, "http://www.vendor.example/register", GetType(modScoreboard).Assembly.GetName().Version.ToString())
+    Friend MyReg As New GALRARIX.Registration.RegMain("Auction Tote Board", 1056, "www.vendor.example", GetType(modScoreboard).Assembly.GetName().Version.ToString())
 
     Friend g_unnmAT As New ProgramNames
 
