@@ -88,7 +88,7 @@ Public Class GalrarixTests
 
     <Fact>
     Public Sub TextAutoSizeGivesTheGroupTheSizeOfItsLongestText()
-        Dim MakeLabel = Function(Text As String) New Label With {.AutoSize = False, .Size = New Size(200, 40), .Text = Text}
+        Dim MakeLabel = Function(Text As String) New Label With {.AutoSize = False, .Size = New Size(200, 40), .Text = Text, .BorderStyle = BorderStyle.FixedSingle, .UseCompatibleTextRendering = False}
         Dim ShortLabel As Label = MakeLabel("Lot"), LongLabel As Label = MakeLabel("Reserve not met, lot withdrawn")
         Dim ShortAlone As Label = MakeLabel("Lot"), LongAlone As Label = MakeLabel("Reserve not met, lot withdrawn")
 
@@ -99,6 +99,8 @@ Public Class GalrarixTests
         Assert.Equal(LongAlone.Font.Size, ShortLabel.Font.Size)
         Assert.Equal(LongAlone.Font.Size, LongLabel.Font.Size)
         Assert.True(ShortAlone.Font.Size > LongAlone.Font.Size)
+        ' The text fits inside the border, where it is drawn.
+        Assert.True(TextRenderer.MeasureText(ShortAlone.Text, ShortAlone.Font).Height <= ShortAlone.ClientSize.Height)
     End Sub
 
     <Fact>

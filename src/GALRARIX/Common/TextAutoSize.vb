@@ -108,7 +108,9 @@ Namespace GALRARIX.Common
 			Dim TheTextBox As TextBox = Nothing
 			Dim TheButton As Button = Nothing
 
-			Dim OrignialControlSize As Size = LabelControl.Size
+			' The text must fit inside the border: Mono's Label leaves the border out of its
+			' preferred size and draws nothing when the line is taller than the client area.
+			Dim OrignialControlSize As Size = LabelControl.ClientSize
 			' The control's height is taken as the starting upper bound for the font size.
 			Dim MaxFontSize As Single = OrignialControlSize.Height
 
