@@ -15,7 +15,7 @@ Public Class ProgramTests
         Directory.CreateDirectory(TempDir)
         CharsDir = TempDir
         CloseList()
-        For Each Opt In {"ShowAsk=0", "ShowSold=1", "PriceImmediately=1", "IncrementSource=Options", "Key Increment Value 2=50", "IncrementInterval3=5"}
+        For Each Opt In {"ShowAsk=0", "ShowSold=1", "PriceImmediately=1", "IncrementSource=Options", "Key Increment Value 2=50", "IncrementInterval3=5", "AuctionType=Other Auction"}
             SBOptions.TextAdd(Opt.Split("="c)(0), Opt.Split("="c)(1))
         Next
         SBOptions.KeyAdd("Previous Bid", Keys.PageDown)
@@ -48,17 +48,21 @@ Public Class ProgramTests
     End Function
 
     ''' <summary>
-    ''' Runs the board's New Item; once its modal dialog is up, Answer fills and closes it.
+    ''' Runs Open; once the modal dialog it shows is up, Answer fills and closes it.
     ''' </summary>
-    Private Sub AnswerNewItem(ByVal Answer As Action(Of frmNewItem))
+    Private Sub AnswerDialog(ByVal Open As Action, ByVal Answer As Action)
         Dim Ticker As New Timer With {.Interval = 200}
         AddHandler Ticker.Tick, Sub()
                                     Ticker.Stop()
-                                    Answer(My.MyProject.Forms.frmNewItem)
+                                    Answer()
                                 End Sub
         Ticker.Start()
-        Board.NewItem()
+        Open()
         Ticker.Dispose()
+    End Sub
+
+    Private Sub AnswerNewItem(ByVal Answer As Action(Of frmNewItem))
+        AnswerDialog(AddressOf Board.NewItem, Sub() Answer(My.MyProject.Forms.frmNewItem))
     End Sub
 
     <Fact>
@@ -86,6 +90,82 @@ Public Class ProgramTests
         AnswerNewItem(Sub(Dialog) Dialog.DialogResult = DialogResult.Cancel)
         Assert.Equal(3, CurrentAuctionList.AuctionItems.Count)
         Assert.Equal("1A", CurrentAuctionItem.Lot)
+    End Sub
+
+    <Fact>
+    Public Sub LotIsEditedWithTheBoardsPrice()
+        SaveDefaultCharacteristicsList()
+        Board.UpdatePrice("40")
+        Dim PriceShown As String = ""
+        SBOptions.KeyAdd("Edit Item", Keys.C)
+        AnswerDialog(Sub() Board.frmScoreboard_KeyDown(Controller, New KeyEventArgs(Keys.C)),
+                     Sub()
+                         PriceShown = My.MyProject.Forms.frmNewItem.txtPrice.Text
+                         My.MyProject.Forms.frmNewItem.txtDescription.Text = "Oak chair"
+                         My.MyProject.Forms.frmNewItem.DialogResult = DialogResult.OK
+                     End Sub)
+        Assert.Equal("40", PriceShown)
+        Assert.Equal("Oak chair", CurrentAuctionItem.Description)
+        Assert.Equal("Oak chair", Board.lblDescription.Text)
+        Assert.Equal(40D, Board.CurrentBid)
+    End Sub
+
+    <Fact>
+    Public Sub OptionsOkSavesAndAppliesCancelLeavesThem()
+        Const Hive As String = "Software\VB and VBA Program Settings\Auction Tote Board"
+        Dim Saved As New Dictionary(Of String, Object)
+        Using Key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Hive)
+            For Each Section In If(Key?.GetSubKeyNames(), {})
+                Using SectionKey = Key.OpenSubKey(Section)
+                    For Each Name In SectionKey.GetValueNames()
+                        Saved(Section & "\" & Name) = SectionKey.GetValue(Name)
+                    Next
+                End Using
+            Next
+        End Using
+        Try
+            SBOptions.TextAdd("Bid", "BID")
+            Dim Options As frmOptions = Nothing
+            AnswerDialog(AddressOf Board.ShowOptions, Sub()
+                                                          Options = My.MyProject.Forms.frmOptions
+                                                          Options.txtIncrement2.Text = "75"
+                                                          Options.tsBid.Text = "OFFER"
+                                                          Options.btnOk.PerformClick()
+                                                      End Sub)
+            Assert.Equal("75", SBOptions.Text("Key Increment Value 2"))
+            Assert.Equal("75", GetSetting("Auction Tote Board", "Text", "Key Increment Value 2"))
+            Assert.Equal("OFFER:", Board.lblBidLabel.Text)
+
+            AnswerDialog(AddressOf Board.ShowOptions, Sub()
+                                                          My.MyProject.Forms.frmOptions.txtIncrement2.Text = "80"
+                                                          My.MyProject.Forms.frmOptions.btnCancel.PerformClick()
+                                                      End Sub)
+            Assert.Equal("75", SBOptions.Text("Key Increment Value 2"))
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(Hive, False)
+            For Each Value In Saved
+                Using Key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Hive & "\" & Value.Key.Split("\"c)(0))
+                    Key.SetValue(Value.Key.Split("\"c)(1), Value.Value)
+                End Using
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AcceptBidTakesTheAskAndSoldStatesShowOneAtATime()
+        SBOptions.Text("ShowAsk") = "1"
+        Board.UpdatePrice("120")
+        Board.AcceptBid()
+        Assert.Equal(120D, Board.CurrentBid)
+
+        Board.SoldToggle()
+        Board.ReserveMetToggle()
+        Assert.Equal("RESERVE MET", Controller.lblSold.Text)
+        Board.ReserveMetToggle()
+        Assert.Equal("", Controller.lblSold.Text)
+        SBOptions.Text("ShowSold") = "0"
+        Board.ReserveNotMetToggle()
+        Assert.Equal("", Controller.lblSold.Text)
     End Sub
 
     <Fact>
