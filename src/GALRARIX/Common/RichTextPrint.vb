@@ -35,19 +35,26 @@ Friend Module RichTextBoxExtensions
         Dim lChar As Integer = 0
         Dim PrintPage As PrintPageEventHandler = _
             Sub(sender As Object, e As PrintPageEventArgs)
-                Dim y As Single = e.MarginBounds.Top
+                ' The page is laid out on a picture of one pixel a hundredth of an inch, then printed
+                ' into the margins: text drawn straight onto Mono's printer graphics lands off place.
+                Dim oPage As New Bitmap(e.MarginBounds.Width, e.MarginBounds.Height)
+                oPage.SetResolution(100, 100)
+                Dim g As Graphics = Graphics.FromImage(oPage)
+                g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+                Dim r As New Rectangle(0, 0, e.MarginBounds.Width, e.MarginBounds.Height)
+                Dim y As Single = r.Top
                 Do While lLine < sLines.Length
                     Dim sText As String = sLines(lLine).Substring(lChar)
                     If sText = "" Then sText = " "
                     Dim lFit, lRows As Integer
-                    Dim oSize As SizeF = e.Graphics.MeasureString(sText, oFonts(lLine), New SizeF(e.MarginBounds.Width, e.MarginBounds.Bottom - y), oFormat, lFit, lRows)
+                    Dim oSize As SizeF = g.MeasureString(sText, oFonts(lLine), New SizeF(r.Width, r.Bottom - y), oFormat, lFit, lRows)
                     If lFit = 0 Then
                         ' A line too tall for an empty page is dropped, so printing always ends.
-                        If y = e.MarginBounds.Top Then lLine += 1 : lChar = 0 : Continue Do
+                        If y = r.Top Then lLine += 1 : lChar = 0 : Continue Do
                         Exit Do
                     End If
                     Using oBrush As New SolidBrush(oColors(lLine))
-                        e.Graphics.DrawString(sText.Substring(0, lFit), oFonts(lLine), oBrush, New RectangleF(e.MarginBounds.Left, y, e.MarginBounds.Width, oSize.Height), oFormat)
+                        g.DrawString(sText.Substring(0, lFit), oFonts(lLine), oBrush, New RectangleF(r.Left, y, r.Width, oSize.Height), oFormat)
                     End Using
                     y += oSize.Height
                     If lFit < sText.Length Then
@@ -57,6 +64,9 @@ Friend Module RichTextBoxExtensions
                     lLine += 1
                     lChar = 0
                 Loop
+                g.Dispose()
+                e.Graphics.DrawImage(oPage, e.MarginBounds)
+                oPage.Dispose()
                 e.HasMorePages = lLine < sLines.Length
             End Sub
         AddHandler TheDocument.PrintPage, PrintPage
