@@ -18,6 +18,8 @@ Partial Friend Class frmController
     ''' </summary>
     Private Sub frmController_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         frmScoreboard.CloseScoreboard(e)
+        ' Mono's Application.Exit raises FormClosing but not FormClosed, so the position is saved here too.
+        If Not e.Cancel AndAlso Not (Me.m_oWindowState Is Nothing) Then Me.m_oWindowState.Save()
     End Sub
 #End Region ' Private Events
 

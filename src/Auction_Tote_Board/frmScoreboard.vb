@@ -196,6 +196,8 @@ Friend Class frmScoreboard
 
     Private Sub frmScoreboard_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         CloseScoreboard(e)
+        ' Mono's Application.Exit raises FormClosing but not FormClosed, so the position is saved here too.
+        If Not e.Cancel AndAlso Not m_oWindowState Is Nothing Then m_oWindowState.Save()
     End Sub
 
     '*************************************************************
