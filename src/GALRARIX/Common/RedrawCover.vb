@@ -36,7 +36,11 @@ Class RedrawCover
         Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(img)
         ' Copies whatever is on screen over the client area at this moment, including any window
         ' lying on top of it.
-        g.CopyFromScreen(m_oControlToCover.PointToScreen(m_oControlToCover.ClientRectangle.Location), Drawing.Point.Empty, m_oControlToCover.ClientSize)
+        ' Only the part that lies on the screen is copied: Mono throws on a region that leaves it,
+        ' as the client area does for a moment when the window leaves full screen.
+        Dim oArea As New Drawing.Rectangle(m_oControlToCover.PointToScreen(m_oControlToCover.ClientRectangle.Location), m_oControlToCover.ClientSize)
+        Dim oOnScreen As Drawing.Rectangle = Drawing.Rectangle.Intersect(oArea, SystemInformation.VirtualScreen)
+        If Not oOnScreen.IsEmpty Then g.CopyFromScreen(oOnScreen.Location, New Drawing.Point(oOnScreen.X - oArea.X, oOnScreen.Y - oArea.Y), oOnScreen.Size)
         m_oCoverPicture.Image = img
         Call m_oControlToCover.Controls.Add(m_oCoverPicture)
         m_oCoverPicture.Bounds = New Drawing.Rectangle(Drawing.Point.Empty, m_oControlToCover.ClientSize)
