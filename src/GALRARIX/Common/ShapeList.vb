@@ -496,10 +496,6 @@ Namespace GALRARIX.Common
 #End Region
 #Region " Private Property Procedures "
     ''' <summary>
-    ''' The equality check ends the SizeChanged and UpdateControlSize round trip once the size
-    ''' matches.
-    ''' </summary>
-    ''' <summary>
     ''' Lays the lamps out in a row inside the padding, spaced by ShapeSpacingPercent of a lamp's width.
     ''' ResizeControl keeps ShapeSize and fits the control around the lamps; ResizeShapes fits the
     ''' lamps into the control's size.
@@ -519,6 +515,10 @@ Namespace GALRARIX.Common
       Me.m_oControlSize = New Size(Me.Padding.Horizontal + lCount * oSize.Width + Math.Max(lCount - 1, 0) * lSpacing, Me.Padding.Vertical + oSize.Height)
       If Me.m_lSizeMode = SizeModeEnum.ResizeControl Then Me.UpdateControlSize()
     End Sub
+    ''' <summary>
+    ''' The equality check ends the SizeChanged and UpdateControlSize round trip once the size
+    ''' matches.
+    ''' </summary>
     Private Sub UpdateControlSize()
       If Me.Size = Me.m_oControlSize Then
         Exit Sub
