@@ -76,9 +76,9 @@ Friend Class EnterPass
     End Sub
 
     Private Sub txtPasswordValue_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPasswordValue.TextChanged
-        ' Text omits the dashes, and blanks from unfilled positions are removed, so Register is
-        ' only enabled once all 16 characters are entered.
-        cmdRegister.Enabled = CBool(Len(txtPasswordValue.Text.Replace(" ", "")) = 16)
+        ' Every position of the mask is required, so Register is only enabled once all 16
+        ' characters are entered. (Under Mono, Text read here still holds the dashes and prompts.)
+        cmdRegister.Enabled = txtPasswordValue.MaskCompleted
     End Sub
 
     Private Sub tmrProcessing_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrProcessing.Tick
