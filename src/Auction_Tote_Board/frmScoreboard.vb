@@ -1267,6 +1267,8 @@ Friend Class frmScoreboard
     End Sub
 
     Private Sub frmScoreboard_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        ' Under Mono the board is still shown after Quit's Application.Exit in Load.
+        If m_oWindowState Is Nothing Then Exit Sub
         UpdateControlScreenInterface()
 
         Bids.ClearBids()
