@@ -99,16 +99,16 @@ Friend Class frmAuctionListEdit
     End Sub
 
     ''' <summary>
-    ''' The grid selects whole rows one at a time, so the clicked cell's row is the single selected
-    ''' row. Clicks in columns other than Edit and Delete do nothing.
+    ''' The grid's columns do not sort, so the clicked cell's row is the item's index in
+    ''' AuctionItems. Clicks in columns other than Edit and Delete do nothing.
     ''' </summary>
     Private Sub dgvItems_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvItems.CellClick
 
         ' Ignore clicks on the column headers
         If e.RowIndex < 0 Then Exit Sub
 
-        ' Get the index of the selected auction item and the type of action that should be performed
-        Dim itemIndex As Long = dgvItems.SelectedRows(0).Index
+        ' Get the index of the clicked auction item and the type of action that should be performed
+        Dim itemIndex As Long = e.RowIndex
         Dim actionName As String = dgvItems.Columns(e.ColumnIndex).Name
 
         ' Perform the requested action (edit the selected item or delete the selected item)

@@ -3,7 +3,7 @@ Option Explicit On
 Namespace Auction_Tote_Board
 ''' <summary>
 ''' Lists one row per auction type. Each type is a file named CharsDir &amp; name &amp;
-''' ".Characteristics", and the grid rows follow the order of modScoreboard.AuctionTypes.
+''' ".Characteristics", and the grid is filled in the order of modScoreboard.AuctionTypes.
 ''' </summary>
 Friend Class frmAuctionType
 
@@ -14,8 +14,8 @@ Friend Class frmAuctionType
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the grid from modScoreboard.AuctionTypes in list order, so a row index is also that
-    ''' type's index in AuctionTypes. CellClick depends on this.
+    ''' Rebuilds the grid from modScoreboard.AuctionTypes in list order. A header click sorts the
+    ''' grid, so CellClick finds a row's type by the name the row shows.
     ''' </summary>
     Private Sub LoadAuctionTypes()
         'if there are any selected rows then store that number so we can reselect it after reload
@@ -47,12 +47,11 @@ Friend Class frmAuctionType
 
     Private Sub dgvItems_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvItems.CellClick
         If e.RowIndex < 0 Then Exit Sub
-        'get current row index and column clicked on
-        Dim RowIndex As Long = dgvItems.SelectedRows.Item(0).Index
+        'get the clicked row's index in AuctionTypes and the column clicked on
+        Dim RowIndex As Long = modScoreboard.AuctionTypes.IndexOf(CStr(dgvItems.Rows(e.RowIndex).Cells("AuctionTypeName").Value))
         Dim ColumnClicked As String = dgvItems.Columns.Item(e.ColumnIndex).Name
 
         If ColumnClicked = "Rename" Then
-            ' The selected row index is used directly as the index into AuctionTypes.
             Dim CurrentFileName As String = modScoreboard.AuctionTypes.Item(RowIndex)
             Dim NewFileName As String = PromptNewFileName(CurrentFileName)
             If Not NewFileName = "" And Not CurrentFileName = NewFileName Then

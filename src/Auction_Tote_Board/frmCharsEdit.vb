@@ -49,9 +49,10 @@ Friend Class frmCharsEdit
     End Sub
 
     Private Sub dgvItems_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvItems.CellClick
-        'get current row index and column clicked on
-        If dgvItems.SelectedRows.Count = 0 Then Exit Sub
-        Dim RowIndex As Long = dgvItems.SelectedRows.Item(0).Index
+        'get the clicked row's index in CharsListSorted, found by its text because a header click
+        'can sort the grid, and the column clicked on
+        If e.RowIndex < 0 Then Exit Sub
+        Dim RowIndex As Long = mChars.CharsListSorted.FindIndex(Function(Ch As AChar) Ch.CharText = CStr(dgvItems.Rows(e.RowIndex).Cells("Characteristic").Value))
         Dim ColumnClicked As String = dgvItems.Columns.Item(e.ColumnIndex).Name
 
         If ColumnClicked = "Edit" Then
