@@ -34,6 +34,9 @@ Partial Friend Class frmController
 
         m_oStretch = New GALRARIX.Common.Stretch(Me)
         m_oStretch.RecordProps()
+        ' Stretched once at the recorded size, so the fonts start at the whole point sizes every resize
+        ' gives: at the designer's 9.75 pt, Mono draws no text in the 24-pixel calculator buttons.
+        m_oStretch.StretchProps()
 
         m_oWindowState = New GALRARIX.Common.WindowState("Auction Tote Board", cWindowName, Me)
         If SaveWindowState() Then
