@@ -198,6 +198,9 @@ Friend Class KeySelect
         Else
             KeyPressed(e.KeyCode)
         End If
+        ' txtKey's text is never used, so no key is typed into it: under Mono the typed keys piled up
+        ' in the hidden box until its caret handling looped for ever.
+        e.SuppressKeyPress = True
     End Sub
 
     ''' <summary>
