@@ -66,6 +66,33 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub BoardShownAfterQuitDoesNothing()
+        ' On Quit the board's Load leaves m_oWindowState Nothing, as a board whose Load never ran.
+        Using QuitBoard As New frmScoreboard
+            GetType(Form).GetMethod("OnShown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(QuitBoard, {EventArgs.Empty})
+            Assert.False(QuitBoard.tmrReg.Enabled)
+            Assert.DoesNotContain(Of ContainerControl)(QuitBoard, MyReg.UnlicensedNoticeContainers)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SortedAuctionTypeGridDeletesTheTypeItsRowShows()
+        For Each Name In {"Cattle", "Goats", "Horses"}
+            SaveCharacteristics(New ACharsList With {.ListName = Name}, True)
+        Next
+        Dim Types As frmAuctionType = My.MyProject.Forms.frmAuctionType
+        Types.Show()
+        Types.dgvItems.Sort(Types.dgvItems.Columns("AuctionTypeName"), ComponentModel.ListSortDirection.Descending)
+        Assert.Equal("Goats", Types.dgvItems.Rows(1).Cells("AuctionTypeName").Value)
+
+        ' A click on that row's Delete link, answered Yes.
+        AnswerDialog(Sub() GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Types.dgvItems, {New DataGridViewCellEventArgs(Types.dgvItems.Columns("Delete").Index, 1)}),
+                     Sub() Application.OpenForms(Application.OpenForms.Count - 1).AcceptButton.PerformClick())
+        Types.Close()
+        Assert.Equal({"Cattle", "Horses"}, AuctionTypes())
+    End Sub
+
+    <Fact>
     Public Sub NewLotIsEnteredIntoTheOpenListAndShownOnBothWindows()
         OpenList("1", "2")
         CurrentAuctionChars = New ACharsList With {.ListName = "Horses"}
