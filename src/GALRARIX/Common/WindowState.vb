@@ -444,9 +444,10 @@ Namespace GALRARIX.Common
             'Minimized states should not be recorded
             If m_oForm.WindowState = Windows.Forms.FormWindowState.Minimized Then Exit Sub
             'If we are in Normal window state, record the bounds
-            If m_oForm.WindowState = Windows.Forms.FormWindowState.Normal Then
-                ' Bounds are taken only in the Normal state, so a maximized or full-screen size
-                ' never replaces the size the window goes back to.
+            If m_oForm.WindowState = Windows.Forms.FormWindowState.Normal AndAlso Not m_oFullScreen.IsFullScreen Then
+                ' Bounds are taken only in the Normal state out of full screen (under Mono a full-screen
+                ' window stays Normal), so a maximized or full-screen size never replaces the size the
+                ' window goes back to.
                 m_oWindowBounds = m_oForm.Bounds
                 m_HaveBounds = True
             End If
