@@ -19,11 +19,14 @@ Friend Class frmAuctionListChooseChars
         ' Load the user-defined Auction Types.
         LoadAuctionTypes()
 
+        ' Restore the selection that Edit List handed back to the caller, if it still exists.
+        cmbAuctionType.SelectedIndex = cmbAuctionType.Items.IndexOf(CharacteristicName)
+
         ' Have the Auction Type selected.
         Me.ShowDialog(frmAuctionType)
 
-        ' Every exit path copies this value back. Cancel has cleared it, but Edit List leaves
-        ' whatever it already held.
+        ' Every exit path copies this value back. Cancel has cleared it, and Edit List has set
+        ' it to the current selection.
         CharacteristicName = mAuctionType
 
         ' The result is OK, Cancel or Retry. Retry comes from Edit List, and the caller should
@@ -89,6 +92,7 @@ Friend Class frmAuctionListChooseChars
         If Not IsNothing(cmbAuctionType.SelectedItem) Then
             lDefault = cmbAuctionType.SelectedItem.ToString
         End If
+        mAuctionType = If(lDefault Is Nothing, "", lDefault.ToString)
 
         ' Throw back to the Auction Types form to update the Auction Types.
         Me.DialogResult = Windows.Forms.DialogResult.Retry
