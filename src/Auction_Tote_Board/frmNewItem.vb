@@ -159,10 +159,12 @@ Friend Class frmNewItem
         End If
 
         ' We are committing the option selections to the Options object.
-        SBOptions.Copy(PageOptionStore)
-        ' This runs before FormClosing validates, so the registry is written even if closing is
-        ' then refused.
-        SBOptions.SaveToRegistry("Auction Tote Board")
+        If CurrentAuctionListDirAndFileName <> "" OrElse cmbAuctionType.SelectedIndex <> -1 Then
+            SBOptions.Copy(PageOptionStore)
+            ' This runs before FormClosing validates, so the same condition is checked here and
+            ' nothing is written when closing will be refused.
+            SBOptions.SaveToRegistry("Auction Tote Board")
+        End If
 
         ' Now we will indicate to callers that the image should be updated.
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -208,7 +210,7 @@ Friend Class frmNewItem
     End Sub
 
     Private Sub txtLotText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLotText.TextChanged
-        PageOptionStore.Text("LotText") = txtLotText.Text
+        If CurrentAuctionListDirAndFileName = "" Then PageOptionStore.Text("LotText") = txtLotText.Text
     End Sub
 
     Private Sub TableLayoutPanel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
