@@ -650,7 +650,7 @@ Friend Class frmScoreboard
             ' With a list loaded, a blank item is inserted directly after the current one. An
             ' index past the end is first pulled back to the last item.
             If CurrentAuctionItemIndex = -1 Then
-                CurrentAuctionItemIndex = 0
+                CurrentAuctionItemIndex = Math.Min(0, CurrentAuctionList.AuctionItems.Count - 1)
             ElseIf CurrentAuctionItemIndex > CurrentAuctionList.AuctionItems.Count - 1 Then
                 CurrentAuctionItemIndex = CurrentAuctionList.AuctionItems.Count - 1
             End If
