@@ -28,9 +28,14 @@ Friend Class DiamondShape
         oPath.CloseFigure()
         ' The region limits both painting and mouse hits, so a click outside the diamond does not
         ' reach this control.
+        Dim oOldRegion As Region = Me.Region
         Region = New Region(oPath)
+        If oOldRegion IsNot Nothing Then oOldRegion.Dispose()
+        oPath.Dispose()
+        oBorderPath.Dispose()
 
         oPen = New Pen(Color.Black, lBorderSize)
+        oPen.Dispose()
 
 
     End Sub
