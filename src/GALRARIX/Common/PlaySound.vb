@@ -9,6 +9,8 @@ Friend Class PlaySound
     Private WithEvents m_oTimer As New System.Timers.Timer()
 
     Private m_IsLooping As Boolean
+    Private m_IsTimed As Boolean
+    Private ReadOnly m_oLock As New Object()
 
     Public Property SoundLocation() As String
         Get
@@ -58,6 +60,8 @@ Friend Class PlaySound
 
 
     Sub PlayOnce()
+        SyncLock m_oLock
+        m_IsTimed = False
         m_IsLooping = False
         m_oTimer.Enabled = False
         If m_oSoundPlayer.SoundLocation = "" Then Exit Sub
@@ -66,9 +70,12 @@ Friend Class PlaySound
         Catch ex As Exception
             ' swallow the error
         End Try
+        End SyncLock
     End Sub
 
     Sub PlayTime(ByRef Duration As TimeSpan)
+        SyncLock m_oLock
+        m_IsTimed = False
         m_IsLooping = False
         m_oTimer.Enabled = False
         If m_oSoundPlayer.SoundLocation = "" Then Exit Sub
@@ -81,10 +88,14 @@ Friend Class PlaySound
         ' Duration must be above zero, since Interval rejects zero or less; 30 seconds gives 30000
         ' ms.
         m_oTimer.Interval = Duration.TotalMilliseconds
+        m_IsTimed = True
         m_oTimer.Enabled = True
+        End SyncLock
     End Sub
 
     Sub PlayLooping()
+        SyncLock m_oLock
+        m_IsTimed = False
         m_oTimer.Enabled = False
         If m_oSoundPlayer.SoundLocation = "" Then Exit Sub
         Try
@@ -93,13 +104,17 @@ Friend Class PlaySound
         Catch ex As Exception
             ' swallow the error
         End Try
+        End SyncLock
     End Sub
 
 
     Sub StopPlaying()
+        SyncLock m_oLock
+        m_IsTimed = False
         m_oTimer.Enabled = False
         m_oSoundPlayer.Stop()
         m_IsLooping = False
+        End SyncLock
     End Sub
 
 
@@ -113,9 +128,13 @@ Friend Class PlaySound
     ''' With no SynchronizingObject set, this runs on a thread-pool thread, not the UI thread.
     ''' </summary>
     Private Sub m_oTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles m_oTimer.Elapsed
+        SyncLock m_oLock
+        If Not m_IsTimed Then Exit Sub
+        m_IsTimed = False
         m_oTimer.Enabled = False
         m_oSoundPlayer.Stop()
         m_IsLooping = False
+        End SyncLock
     End Sub
 
     Sub New()
