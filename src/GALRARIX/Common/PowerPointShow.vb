@@ -15,6 +15,7 @@ Partial Class PowerPointShow
     Private m_lInputHwnd As IntPtr
     Private m_sSlideShowPath As String
     Private m_Running
+    Private ReadOnly m_oShowLock As New Object
 
 #Region "Declarations"
     Public ReadOnly HWND_BOTTOM As IntPtr
@@ -343,8 +344,13 @@ Partial Class PowerPointShow
         m_sSlideShowPath = Path
         ' CloseShow and InitializeShow run on this thread, and every UI change they make goes
         ' through Invoke.
-        Dim Thread As New Thread(AddressOf CloseInitializeShow)
+        Dim Thread As New Thread(AddressOf CloseInitializeShowLocked)
         Thread.Start()
+    End Sub
+    Private Sub CloseInitializeShowLocked()
+        SyncLock m_oShowLock
+            CloseInitializeShow()
+        End SyncLock
     End Sub
     Private Sub CloseInitializeShow()
         CloseShow()
@@ -418,8 +424,13 @@ Partial Class PowerPointShow
         ReloadInternal()
     End Sub
     Public Sub ReloadAsync()
-        Dim Thread = New Thread(AddressOf ReloadInternal)
+        Dim Thread = New Thread(AddressOf ReloadInternalLocked)
         Thread.Start()
+    End Sub
+    Private Sub ReloadInternalLocked()
+        SyncLock m_oShowLock
+            ReloadInternal()
+        End SyncLock
     End Sub
     Private Sub ReloadInternal()
         ' Slide and path are captured before quitting, because CloseApp sets the window to
@@ -606,9 +617,16 @@ Partial Class PowerPointShow
     End Function
     Private Function IsPowerPointInstalledAndUpdateControl() As Boolean
         Dim bIsPowerPointInstalled = IsPowerPointInstalled()
-        lblPptNotInstalled.Visible = Not bIsPowerPointInstalled
+        If Me.InvokeRequired Then
+            Me.Invoke(New SetPptContainerVisibleDelegate(AddressOf SetPptNotInstalledVisible), Not bIsPowerPointInstalled)
+        Else
+            SetPptNotInstalledVisible(Not bIsPowerPointInstalled)
+        End If
         Return bIsPowerPointInstalled
     End Function
+    Private Sub SetPptNotInstalledVisible(ByVal IsVisible As Boolean)
+        lblPptNotInstalled.Visible = IsVisible
+    End Sub
     Private Sub SetupControl()
         ' Reading Handle forces the window handle to be created. The panel's handle is the one the
         ' show is reparented into.
