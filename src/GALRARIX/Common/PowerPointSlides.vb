@@ -194,6 +194,7 @@ Partial Class PowerPointSlides
         X.X = Bounds.Left * 72 / Rs.DpiX
         X.Width = Bounds.Width * 72 / Rs.DpiX
         X.Height = Bounds.Height * 72 / Rs.DpiY
+        Rs.Dispose()
         Return X
     End Function
 
@@ -336,7 +337,7 @@ Partial Class PowerPointSlides
                             SSW.View.GotoSlide(CurrentSlideShowSlideNumber)
                         End If
                     Catch ex As Exception
-                        MsgBox("a1")
+                        ' A window whose show has closed is skipped.
                     End Try
                 End If
             Next
