@@ -98,10 +98,13 @@ Partial Class PowerPointSlides
         Friend Sub ShowWindow(Optional ByVal ForceReload As Boolean = False)
             If mForm.Visible = False Then Exit Sub
             If IsNothing(PowerPointSlideShow.objPresSet) Then Exit Sub
+            ' Lets a hide still running finish first, so it cannot clear the show opened here.
+            If IsNothing(mHideThread) = False Then mHideThread.Join()
             If ForceReload = True And IsNothing(SlideShowWin) = False Then
                 ' Keeps the shared position so the reopened show resumes on the same slide.
                 PowerPointSlideShow.CurrentSlide = SlideShowWin.View.CurrentShowPosition
                 SlideShowWin.View.Exit()
+                If IsNothing(objPres) = False Then objPres.Close()
             End If
             If (IsNothing(SlideShowWin) Or ForceReload) And My.Computer.FileSystem.FileExists(PowerPointSlideShow.mSlideShowPath) Then
                 objPres = PowerPointSlideShow.objPresSet.Open(PowerPointSlideShow.mSlideShowPath, _
@@ -139,9 +142,11 @@ Partial Class PowerPointSlides
         ''' </summary>
         Friend Sub HideWindow(Optional ByVal ForceSynchronous As Boolean = False)
             Dim X As Thread = New Thread(AddressOf HideWindowSub)
+            mHideThread = X
             X.Start()
             If ForceSynchronous Then X.Join()
         End Sub
+        Private mHideThread As Thread
 
         Private Sub mForm_VisibleChanged(sender As Object, e As EventArgs) Handles mForm.VisibleChanged
             If mForm.Visible Then ShowWindow() Else HideWindow()
@@ -163,6 +168,10 @@ Partial Class PowerPointSlides
                 If IsNothing(objPres) = False AndAlso IsNothing(SlideShowWin) = False Then
                     Try
                         SlideShowWin.View.Exit()
+                    Catch ex As Exception
+                    End Try
+                    Try
+                        objPres.Close()
                     Catch ex As Exception
                     End Try
                     ' Cleared even if Exit failed, so the next ShowWindow opens a new copy.
