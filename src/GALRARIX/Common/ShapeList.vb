@@ -282,6 +282,7 @@ Namespace GALRARIX.Common
       End Sub
       Public Overrides Sub Remove()
         Me.m_oShapeContainer.Shapes.Remove(Me.m_oSimpleShape)
+        Me.m_oShapeContainer = Nothing
       End Sub
 #End Region
 #Region " Shape Property Procedures "
@@ -412,6 +413,7 @@ Namespace GALRARIX.Common
       End Sub
       Public Overrides Sub Remove()
         Me.m_oContainer.Controls.Remove(Me.m_oDiamond)
+        Me.m_oDiamond.Dispose()
       End Sub
 #End Region
 #End Region
