@@ -420,6 +420,7 @@ Friend Class Stretch
                         Case "Highlight"
                             ''''''''''''''''''''''''''''''''
                             Dim h As Highlight = DirectCast(this, Highlight)
+                            p.Location = ctrl.Location
                             p.ThicknessProportion = h.ThicknessProportion
 
                             ''''''''''''''''''''''''''''''''
@@ -677,7 +678,7 @@ Friend Class Stretch
                     myShapeList.ShapeSize = s
                 End If
 
-                ' Highlight is only recorded for ThicknessProportion, so this runs for every
+                ' Highlight always records ThicknessProportion, so this runs for every
                 ' Highlight, even when the recorded value is zero.
                 If TypeOf this Is Highlight Then
                     DirectCast(this, Highlight).ThicknessProportion = CType((info.ThicknessProportion * proportionWidth), Single)
