@@ -669,6 +669,8 @@ Namespace GALRARIX.Common
     ''' </summary>
     Private Sub DrawCorners()
       If Not m_Loaded Then Exit Sub
+      Dim OldFormRegion As Region = Me.Region
+      Dim OldPanelRegion As Region = Me.pnlStretch.Region
       Select Case mDisplayMode
         Case DisplayModeEnum.Floating
           Me.Region = GetRoundedRectangleRegion(MyBase.Size)
@@ -677,15 +679,21 @@ Namespace GALRARIX.Common
           Me.Region = GetRectangleRegion(MyBase.Size)
           Me.pnlStretch.Region = GetRoundedRectangleRegion(Me.pnlStretch.Size)
       End Select
+      If OldFormRegion IsNot Nothing AndAlso OldFormRegion IsNot Me.Region Then OldFormRegion.Dispose()
+      If OldPanelRegion IsNot Nothing AndAlso OldPanelRegion IsNot Me.pnlStretch.Region Then OldPanelRegion.Dispose()
 
     End Sub
 
     Private Function GetRoundedRectangleRegion(ByVal RegionSize As Size) As Region
-      Return New Region(RoundedRectangle(New Rectangle(New Point(0, 0), RegionSize), Me.mRoundedCorners))
+      Using RegionPath As GraphicsPath = RoundedRectangle(New Rectangle(New Point(0, 0), RegionSize), Me.mRoundedCorners)
+        Return New Region(RegionPath)
+      End Using
     End Function
 
     Private Function GetRectangleRegion(ByVal RegionSize As Size) As Region
-      Return New Region(RoundedRectangle(New Rectangle(New Point(0, 0), RegionSize), 0))
+      Using RegionPath As GraphicsPath = RoundedRectangle(New Rectangle(New Point(0, 0), RegionSize), 0)
+        Return New Region(RegionPath)
+      End Using
     End Function
 
     Private Sub StretchForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
