@@ -11,6 +11,7 @@ Namespace GALRARIX.Common
 
 		Private mAllowWordWrap As Boolean = False
 		Private mControlList As New List(Of Control)
+		Private mAssignedFonts As New Dictionary(Of Control, Font)
 		Private m_IgnoreSizeChange As Boolean = False
 		Private WithEvents m_oRefreshTimer As New Timer()
 
@@ -86,7 +87,13 @@ Namespace GALRARIX.Common
 
 			For Each l As Control In mControlList
 
+				Dim OldFont As Font = Nothing
+				mAssignedFonts.TryGetValue(l, OldFont)
+
 				l.Font = GetControlFontAtSize(l, FontSize)
+				mAssignedFonts(l) = l.Font
+
+				If OldFont IsNot Nothing AndAlso OldFont IsNot l.Font Then OldFont.Dispose()
 
 			Next
 
