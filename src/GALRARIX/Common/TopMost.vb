@@ -40,7 +40,7 @@ Namespace GALRARIX.Common
 
 					Select Case value
 						Case bTrue
-							MyBG.RunWorkerAsync()
+							If Not MyBG.IsBusy Then MyBG.RunWorkerAsync()
 						Case False
 							MyBG.CancelAsync()
 					End Select
@@ -73,6 +73,10 @@ Namespace GALRARIX.Common
 				End If
 			End While
 
+		End Sub
+
+		Private Sub MyBG_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles MyBG.RunWorkerCompleted
+			If mStayOnTop AndAlso Not MyBG.IsBusy Then MyBG.RunWorkerAsync()
 		End Sub
 
 		Private Sub mForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles mForm.FormClosed
