@@ -38,7 +38,7 @@ Namespace GALRARIX.Common
 
         Private Sub TriangleShape_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
-            Dim oPath As New GraphicsPath
+            Dim oPath As GraphicsPath
             ' A BorderWidth of zero or less draws nothing, but the region still gives the control
             ' its triangle shape.
             If m_iBorderWidth > 0 Then
@@ -48,7 +48,10 @@ Namespace GALRARIX.Common
                 ' The region clips the control to the triangle, which cuts off the outer half of a
                 ' stroke centred on the edge. Doubling the pen leaves about BorderWidth visible;
                 ' for example, width 3 uses a 6-pixel pen with 3 pixels showing.
-                e.Graphics.DrawPath(New Pen(m_oBorderColor, m_iBorderWidth * 2), oPath)
+                Using oPen As New Pen(m_oBorderColor, m_iBorderWidth * 2)
+                    e.Graphics.DrawPath(oPen, oPath)
+                End Using
+                oPath.Dispose()
 
             End If
 
@@ -94,8 +97,11 @@ Namespace GALRARIX.Common
 
             Dim path As GraphicsPath = GetPath()
             Dim Tri As Region = New Region(path)
+            path.Dispose()
+            Dim oldRegion As Region = Me.Region
             ' Outside the region the control is neither drawn nor hit by the mouse.
             Me.Region = Tri
+            If oldRegion IsNot Nothing Then oldRegion.Dispose()
 
         End Sub
 
