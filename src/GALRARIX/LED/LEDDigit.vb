@@ -504,12 +504,11 @@ Friend Class LEDDigit
             DrawSegmentsForText()
 
             ' Draw the dot matrix
-            Dim oBrush As Brush
+            Dim oBrush As Brush = New System.Drawing.SolidBrush(ForeColor)
             Dim RectDot As Rectangle
             For iDX As Integer = 1 To DOTS_WIDE
                 For iDY As Integer = 1 To DOTS_HIGH
                     If CircleArray(iDX, iDY) Then
-                        oBrush = New System.Drawing.SolidBrush(ForeColor)
                         With RectDot
                             .X = XOffset + (iDX - 1) * iDotSize : .Y = YOffset + (iDY - 1) * iDotSize
                             .Width = iDotSize : .Height = iDotSize
@@ -518,6 +517,7 @@ Friend Class LEDDigit
                     End If
                 Next
             Next
+            oBrush.Dispose()
         End Sub
 
         Protected Overrides Sub DS(ByVal Segment As Integer, ByVal IsOn As Boolean)
@@ -582,6 +582,7 @@ Friend Class LEDDigit
             oBrush = New System.Drawing.SolidBrush(ForeColor)
 
             Graphics.DrawString(Text, Font, oBrush, (Size.Width - oSize.Width) / 2, (Size.Height - oSize.Height) / 2, StringFormat.GenericTypographic)
+            oBrush.Dispose()
         End Sub
     End Class
 
