@@ -354,6 +354,7 @@ Friend Class LEDNumber
                 RemoveHandler m_oLEDDigits(lCounter).MouseMove, AddressOf Digits_MouseMove
                 RemoveHandler m_oLEDDigits(lCounter).MouseUp, AddressOf Digits_MouseUp
                 RemoveHandler m_oLEDDigits(lCounter).MouseWheel, AddressOf Digits_MouseWheel
+                m_oLEDDigits(lCounter).Dispose()
             Next
             'reduce array
             ReDim Preserve m_oLEDDigits(0 To lDigits)
