@@ -221,6 +221,7 @@ Namespace GALRARIX.LED
                     For iDigit As Integer = 1 To m_oLEDNumbers.GetUpperBound(0)
                         m_oLEDNumbers(iDigit).DigitType = m_lDigitType
                     Next iDigit
+                    ReCalculateSize()
                 End If
             End Set
         End Property
@@ -523,6 +524,8 @@ Namespace GALRARIX.LED
                     End If
                 End With
             Next Index
+            oBrush.Dispose()
+            oEraser.Dispose()
         End Sub
         Private Sub PaintSeparatorsFontDigit(ByRef G As Drawing.Graphics)
             If m_ShowSeparators = False Then
@@ -548,6 +551,7 @@ Namespace GALRARIX.LED
                                 )
                 End With
             Next Index
+            oBrush.Dispose()
         End Sub
 
         Private Function GetMaxLength(Optional ByVal ReCalc As Boolean = False) As Long
