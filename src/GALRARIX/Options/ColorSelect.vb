@@ -96,8 +96,8 @@ Friend Class ColorSelect
     ''' does not rescale the size again; UpdateSize then works out the final size.
     ''' </summary>
     Protected Overrides Sub ScaleControl(ByVal factor As System.Drawing.SizeF, ByVal specified As System.Windows.Forms.BoundsSpecified)
-        m_oScaleFactor.Width = m_oScaleFactor.Width * Me.AutoScaleFactor.Width
-        m_oScaleFactor.Height = m_oScaleFactor.Height * Me.AutoScaleFactor.Height
+        m_oScaleFactor.Width = m_oScaleFactor.Width * factor.Width
+        m_oScaleFactor.Height = m_oScaleFactor.Height * factor.Height
         lblName.Scale(factor)
         picColor.Scale(factor)
         MyBase.ScaleControl(factor, specified And BoundsSpecified.Location)
