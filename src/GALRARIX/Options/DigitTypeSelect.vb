@@ -106,7 +106,7 @@ Friend Class DigitTypeSelect
         ledPreview.DigitType = m_lDigitTypeSetting
     End Sub
 
-    Private Sub DigitTypeSelect_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DigitTypeSelect_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FontChanged
         'Need to update label's font just in case height of the label has changed
         lblName.Font = New System.Drawing.Font(Me.Font, FontStyle.Bold)
         cboSetting.Font = Me.Font
@@ -116,7 +116,7 @@ Friend Class DigitTypeSelect
         ledPreview.FontSize = m_lDigitSize
         UpdateSize() 'Update the control's size
     End Sub
-    Private Sub DigitTypeSelect_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DigitTypeSelect_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         If m_ChangingSize = False Then
             UpdateControlSize()
         End If
