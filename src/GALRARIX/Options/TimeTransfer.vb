@@ -80,6 +80,12 @@ Friend Class TimeTransfer
     ' ------------------------------------------------------------------------
 
     Public Sub Destroy()
+        If Me.m_oTimeSelects IsNot Nothing Then
+            Dim oTimeInfo As TimeInfo
+            For Each oTimeInfo In Me.m_oTimeSelects
+                RemoveHandler oTimeInfo.TimeSelect.TimeChanged, AddressOf TimeChanged
+            Next
+        End If
         Me.m_oOptionStore = Nothing
         Me.m_oTimeSelects = Nothing
     End Sub
