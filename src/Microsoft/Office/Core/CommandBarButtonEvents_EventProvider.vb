@@ -109,7 +109,8 @@ Namespace Microsoft.Office.Core
                 Try
                     ' The count is taken before removal. A count of 1 means the last helper is
                     ' going.
-                    Dim cnt As Integer = m_aEventSinkHelpers.Count
+                    Dim cnt As Integer = 0
+                    If Not (m_aEventSinkHelpers Is Nothing) Then cnt = m_aEventSinkHelpers.Count
                     Dim index As Integer
                     For index = 0 To cnt - 1
                         Dim sinkHelper As _CommandBarButtonEvents_SinkHelper = CType(m_aEventSinkHelpers(index), _CommandBarButtonEvents_SinkHelper)
