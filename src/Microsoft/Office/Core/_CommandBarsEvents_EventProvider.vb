@@ -104,7 +104,8 @@ Namespace Microsoft.Office.Core
                 Try
                     ' The count is taken before removal. A count of 1 means the last helper is
                     ' going.
-                    Dim cnt As Integer = m_aEventSinkHelpers.Count
+                    Dim cnt As Integer = 0
+                    If Not (m_aEventSinkHelpers Is Nothing) Then cnt = m_aEventSinkHelpers.Count
                     Dim index As Integer
                     For index = 0 To cnt - 1
                         Dim sinkHelper As _CommandBarsEvents_SinkHelper = CType(m_aEventSinkHelpers(index), _CommandBarsEvents_SinkHelper)
