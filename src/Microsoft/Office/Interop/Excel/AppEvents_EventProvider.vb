@@ -80,6 +80,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookAfterXmlExport(ByVal param0 As AppEvents_WorkbookAfterXmlExportEventHandler) Implements AppEvents_Event.remove_WorkbookAfterXmlExport
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 ' Count is read before any removal. With count = 1 the match was the only helper.
                 ' With count = 3, a match leaves 2 helpers and the connection stays.
                 Dim count As Integer = m_aEventSinkHelpers.Count
@@ -140,6 +141,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookBeforeXmlExport(ByVal param0 As AppEvents_WorkbookBeforeXmlExportEventHandler) Implements AppEvents_Event.remove_WorkbookBeforeXmlExport
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -183,6 +185,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookAfterXmlImport(ByVal param0 As AppEvents_WorkbookAfterXmlImportEventHandler) Implements AppEvents_Event.remove_WorkbookAfterXmlImport
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -226,6 +229,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookBeforeXmlImport(ByVal param0 As AppEvents_WorkbookBeforeXmlImportEventHandler) Implements AppEvents_Event.remove_WorkbookBeforeXmlImport
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -271,6 +275,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookSync(ByVal param0 As AppEvents_WorkbookSyncEventHandler) Implements AppEvents_Event.remove_WorkbookSync
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
 
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
@@ -324,6 +329,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookPivotTableOpenConnection(ByVal param0 As AppEvents_WorkbookPivotTableOpenConnectionEventHandler) Implements AppEvents_Event.remove_WorkbookPivotTableOpenConnection
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -367,6 +373,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookPivotTableCloseConnection(ByVal param0 As AppEvents_WorkbookPivotTableCloseConnectionEventHandler) Implements AppEvents_Event.remove_WorkbookPivotTableCloseConnection
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -410,6 +417,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetPivotTableUpdate(ByVal param0 As AppEvents_SheetPivotTableUpdateEventHandler) Implements AppEvents_Event.remove_SheetPivotTableUpdate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -453,6 +461,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetFollowHyperlink(ByVal param0 As AppEvents_SheetFollowHyperlinkEventHandler) Implements AppEvents_Event.remove_SheetFollowHyperlink
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -496,6 +505,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WindowDeactivate(ByVal param0 As AppEvents_WindowDeactivateEventHandler) Implements AppEvents_Event.remove_WindowDeactivate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -539,6 +549,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WindowActivate(ByVal param0 As AppEvents_WindowActivateEventHandler) Implements AppEvents_Event.remove_WindowActivate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -582,6 +593,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WindowResize(ByVal param0 As AppEvents_WindowResizeEventHandler) Implements AppEvents_Event.remove_WindowResize
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -625,6 +637,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookAddinUninstall(ByVal param0 As AppEvents_WorkbookAddinUninstallEventHandler) Implements AppEvents_Event.remove_WorkbookAddinUninstall
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -668,6 +681,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookAddinInstall(ByVal param0 As AppEvents_WorkbookAddinInstallEventHandler) Implements AppEvents_Event.remove_WorkbookAddinInstall
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -711,6 +725,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookNewSheet(ByVal param0 As AppEvents_WorkbookNewSheetEventHandler) Implements AppEvents_Event.remove_WorkbookNewSheet
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -754,6 +769,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookBeforePrint(ByVal param0 As AppEvents_WorkbookBeforePrintEventHandler) Implements AppEvents_Event.remove_WorkbookBeforePrint
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -797,6 +813,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookBeforeSave(ByVal param0 As AppEvents_WorkbookBeforeSaveEventHandler) Implements AppEvents_Event.remove_WorkbookBeforeSave
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -840,6 +857,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookBeforeClose(ByVal param0 As AppEvents_WorkbookBeforeCloseEventHandler) Implements AppEvents_Event.remove_WorkbookBeforeClose
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -883,6 +901,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookDeactivate(ByVal param0 As AppEvents_WorkbookDeactivateEventHandler) Implements AppEvents_Event.remove_WorkbookDeactivate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -926,6 +945,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookActivate(ByVal param0 As AppEvents_WorkbookActivateEventHandler) Implements AppEvents_Event.remove_WorkbookActivate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -969,6 +989,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_WorkbookOpen(ByVal param0 As AppEvents_WorkbookOpenEventHandler) Implements AppEvents_Event.remove_WorkbookOpen
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1012,6 +1033,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetChange(ByVal param0 As AppEvents_SheetChangeEventHandler) Implements AppEvents_Event.remove_SheetChange
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1055,6 +1077,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetCalculate(ByVal param0 As AppEvents_SheetCalculateEventHandler) Implements AppEvents_Event.remove_SheetCalculate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1098,6 +1121,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetDeactivate(ByVal param0 As AppEvents_SheetDeactivateEventHandler) Implements AppEvents_Event.remove_SheetDeactivate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1141,6 +1165,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetActivate(ByVal param0 As AppEvents_SheetActivateEventHandler) Implements AppEvents_Event.remove_SheetActivate
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1184,6 +1209,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetBeforeRightClick(ByVal param0 As AppEvents_SheetBeforeRightClickEventHandler) Implements AppEvents_Event.remove_SheetBeforeRightClick
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1227,6 +1253,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetBeforeDoubleClick(ByVal param0 As AppEvents_SheetBeforeDoubleClickEventHandler) Implements AppEvents_Event.remove_SheetBeforeDoubleClick
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1270,6 +1297,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_SheetSelectionChange(ByVal param0 As AppEvents_SheetSelectionChangeEventHandler) Implements AppEvents_Event.remove_SheetSelectionChange
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
                 For i = 0 To count - 1
@@ -1315,6 +1343,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' </summary>
         Public Sub remove_NewWorkbook(ByVal param0 As AppEvents_NewWorkbookEventHandler) Implements AppEvents_Event.remove_NewWorkbook
             SyncLock Me
+                If m_aEventSinkHelpers Is Nothing Then Exit Sub
 
                 Dim count As Integer = m_aEventSinkHelpers.Count
                 Dim i As Integer
