@@ -41,6 +41,7 @@ Friend NotInheritable Class RefreshEvents_EventProvider
             System.Threading.Monitor.Enter(Me)
 
             Try
+                If m_aEventSinkHelpers Is Nothing Then Return
 
                 Dim length As Integer = m_aEventSinkHelpers.Count
                 Dim index As Integer
@@ -102,6 +103,7 @@ Friend NotInheritable Class RefreshEvents_EventProvider
             System.Threading.Monitor.Enter(Me)
 
             Try
+                If m_aEventSinkHelpers Is Nothing Then Return
 
                 Dim length As Integer = m_aEventSinkHelpers.Count
                 Dim index As Integer
