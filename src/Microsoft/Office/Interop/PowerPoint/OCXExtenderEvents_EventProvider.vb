@@ -130,7 +130,8 @@ Namespace Microsoft.Office.Interop.PowerPoint
                 Try
                     ' The count covers helpers for both events, so the connection is released only
                     ' when none of either kind remain.
-                    Dim cnt As Integer = m_aEventSinkHelpers.Count
+                    Dim cnt As Integer = 0
+                    If Not (m_aEventSinkHelpers Is Nothing) Then cnt = m_aEventSinkHelpers.Count
                     Dim index As Integer
                     For index = 0 To cnt - 1
                         Dim sinkHelper As OCXExtenderEvents_SinkHelper = CType(m_aEventSinkHelpers(index), OCXExtenderEvents_SinkHelper)
@@ -191,7 +192,8 @@ Namespace Microsoft.Office.Interop.PowerPoint
 
                 System.Threading.Monitor.Enter(Me)
                 Try
-                    Dim cnt As Integer = m_aEventSinkHelpers.Count
+                    Dim cnt As Integer = 0
+                    If Not (m_aEventSinkHelpers Is Nothing) Then cnt = m_aEventSinkHelpers.Count
                     Dim index As Integer
                     For index = 0 To cnt - 1
                         Dim sinkHelper As OCXExtenderEvents_SinkHelper = CType(m_aEventSinkHelpers(index), OCXExtenderEvents_SinkHelper)
