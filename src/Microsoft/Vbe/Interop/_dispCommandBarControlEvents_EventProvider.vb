@@ -53,7 +53,8 @@ Friend NotInheritable Class _dispCommandBarControlEvents_EventProvider
             ' Removes only the first sink whose delegate equals param0. Count is read before
             ' removal, so Count = 1 means the list is now empty.
             SyncLock Me
-                Dim Count As Integer = Me.m_aEventSinkHelpers.Count
+                Dim Count As Integer = 0
+                If (Not (Me.m_aEventSinkHelpers) Is Nothing) Then Count = Me.m_aEventSinkHelpers.Count
                 Dim i As Integer = 0
                 Dim EventSink As _dispCommandBarControlEvents_SinkHelper
                 If Count > 0 Then
