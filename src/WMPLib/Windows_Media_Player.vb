@@ -99,7 +99,7 @@ Namespace WMPLib
         Function getSAMIStyleName(<[In]()> ByVal nIndex As Integer) As <MarshalAs(UnmanagedType.BStr)> String
     End Interface
 
-    <ComImport(), TypeLibType(CShort(4160)), Guid("74C09E02-F828-11D2-A74B-00A0C905F36E")>
+    <ComImport(), TypeLibType(CShort(4160)), Guid("74C09E02-F828-11D2-A74B-00A0C905F36E"), InterfaceType(CShort(2))>
     Friend Interface IWMPControls
         <MethodImpl(MethodImplOptions.InternalCall), DispId(51)>
         Sub play()
