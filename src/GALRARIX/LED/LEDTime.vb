@@ -485,6 +485,7 @@ Namespace GALRARIX.LED
                     RemoveHandler m_oLEDNumbers(CInt(iPt)).MouseMove, AddressOf Digits_MouseMove
                     RemoveHandler m_oLEDNumbers(CInt(iPt)).MouseUp, AddressOf Digits_MouseUp
                     RemoveHandler m_oLEDNumbers(CInt(iPt)).MouseWheel, AddressOf Digits_MouseWheel
+                    m_oLEDNumbers(CInt(iPt)).Dispose()
                 Next iPt
                 ReDim Preserve m_oLEDNumbers(CInt(iUBound))
                 ReDim Preserve m_oSeparators(CInt(iUBound - 1))
