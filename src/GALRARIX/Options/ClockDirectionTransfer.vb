@@ -64,6 +64,11 @@ Friend Class ClockDirectionTransfer
 
 
     Public Sub Destroy()
+        If m_oClockDirectionSelects IsNot Nothing Then
+            For Each Info As ClockDirectionInfo In m_oClockDirectionSelects
+                RemoveHandler Info.ClockDirectionSelect.ClockDirectionChanged, AddressOf ClockDirectionChanged
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oClockDirectionSelects = Nothing
     End Sub

@@ -47,6 +47,11 @@ Friend Class ColorTransfer
         m_oOptionStore.Color(sColorName) = NewColor
     End Sub
     Public Sub Destroy()
+        If m_oColorSelects IsNot Nothing Then
+            For Each Info As ColorInfo In m_oColorSelects
+                RemoveHandler Info.ColorSelect.SelectedColorChanged, AddressOf SelectedColorChanged
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oColorSelects = Nothing
     End Sub

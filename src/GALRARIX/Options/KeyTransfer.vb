@@ -125,6 +125,12 @@ Friend Class KeyTransfer
     ''' After this, any member that reads the store or the list fails.
     ''' </summary>
     Public Sub Destroy()
+        If m_oKeySelects IsNot Nothing Then
+            For Each Info As KeyInfo In m_oKeySelects
+                RemoveHandler Info.KeySelect.KeyChanging, AddressOf KeyChanging
+                RemoveHandler Info.KeySelect.KeyChanged, AddressOf KeyChanged
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oKeySelects = Nothing
     End Sub

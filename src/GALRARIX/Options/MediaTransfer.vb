@@ -68,6 +68,12 @@ Friend Class MediaTransfer
     End Sub
 
     Public Sub Destroy()
+        If m_oMediaSelects IsNot Nothing Then
+            For Each Info As MediaInfo In m_oMediaSelects
+                RemoveHandler Info.MediaSelect.MediaChanged, AddressOf MediaChanged
+                RemoveHandler Info.MediaSelect.DefaultClicked, AddressOf DefaultClicked
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oMediaSelects = Nothing
     End Sub

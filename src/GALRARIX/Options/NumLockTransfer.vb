@@ -43,6 +43,11 @@ Class NumLockTransfer
         m_oOptionStore.NumLock(MyNumLockName) = NewNumLockSetting
     End Sub
     Public Sub Destroy()
+        If m_oNumLockSelects IsNot Nothing Then
+            For Each Info As NumLockInfo In m_oNumLockSelects
+                RemoveHandler Info.NumLockSelect.NumLockChanged, AddressOf NumLockChanged
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oNumLockSelects = Nothing
     End Sub

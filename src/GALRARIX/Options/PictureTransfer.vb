@@ -70,6 +70,11 @@ Friend Class PictureTransfer
     End Sub
 
     Public Sub Destroy()
+        If m_oPictureSelects IsNot Nothing Then
+            For Each Info As PictureInfo In m_oPictureSelects
+                RemoveHandler Info.PictureSelect.PictureChanged, AddressOf PictureChanged
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oPictureSelects = Nothing
     End Sub

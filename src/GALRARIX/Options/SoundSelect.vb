@@ -283,6 +283,12 @@ Friend Class SoundTransfer
     End Sub
 
     Public Sub Destroy()
+        If m_oSoundSelects IsNot Nothing Then
+            For Each Info As SoundInfo In m_oSoundSelects
+                RemoveHandler Info.SoundSelect.SoundChanged, AddressOf SoundChanged
+                RemoveHandler Info.SoundSelect.DefaultClicked, AddressOf DefaultClicked
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oSoundSelects = Nothing
     End Sub

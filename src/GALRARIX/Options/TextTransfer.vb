@@ -77,6 +77,11 @@ Friend Class TextTransfer
     End Sub
 
     Public Sub Destroy()
+        If m_oTextSelects IsNot Nothing Then
+            For Each Info As TextInfo In m_oTextSelects
+                RemoveHandler Info.TextSelect.TextChanged, AddressOf TextChanged
+            Next
+        End If
         m_oOptionStore = Nothing
         m_oTextSelects = Nothing
     End Sub
