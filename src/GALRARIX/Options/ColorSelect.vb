@@ -77,7 +77,7 @@ Friend Class ColorSelect
     Private Sub cmdChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChange.Click
         ChooseColor()
     End Sub
-    Private Sub ColorSelect_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ColorSelect_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FontChanged
         'Need to update label's font just in case height of the label has changed
         lblName.Font = New System.Drawing.Font(Me.Font, FontStyle.Bold)
         UpdateSize() 'Update the control's size
@@ -86,7 +86,7 @@ Friend Class ColorSelect
     ''' Any outside resize is undone by restoring m_oCurrentSize, which keeps the control at its
     ''' computed size.
     ''' </summary>
-    Private Sub ColorSelect_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ColorSelect_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         If m_ChangingSize = False Then
             UpdateControlSize()
         End If

@@ -121,12 +121,12 @@ Namespace GALRARIX.Options
         RaiseEvent PictureChanged(Me, NewPicture)
     End Sub
 
-    Private Sub PictureSelect_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureSelect_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FontChanged
         Me.lblName.Font = New Font(Me.Font, FontStyle.Bold)
         UpdateSize()
     End Sub
 
-    Private Sub PictureSelect_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureSelect_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' Snaps any outside resize back to the size this control computed for itself.
         If Not m_ChangingSize Then UpdateControlSize()
     End Sub
