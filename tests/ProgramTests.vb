@@ -15,7 +15,7 @@ Public Class ProgramTests
         Directory.CreateDirectory(TempDir)
         CharsDir = TempDir
         CloseList()
-        For Each Opt In {"ShowAsk=0", "ShowSold=1", "PriceImmediately=1", "IncrementSource=Options", "Key Increment Value 2=50", "IncrementInterval3=5", "AuctionType=Other Auction"}
+        For Each Opt In {"ShowAsk=0", "ShowSold=1", "PriceImmediately=1", "IncrementSource=Options", "Key Increment Value 2=50", "IncrementInterval3=5", "AuctionType=Other Auction", "LotText=LOT"}
             SBOptions.TextAdd(Opt.Split("="c)(0), Opt.Split("="c)(1))
         Next
         SBOptions.KeyAdd("Previous Bid", Keys.PageDown)
@@ -117,6 +117,18 @@ Public Class ProgramTests
         AnswerNewItem(Sub(Dialog) Dialog.DialogResult = DialogResult.Cancel)
         Assert.Equal(3, CurrentAuctionList.AuctionItems.Count)
         Assert.Equal("1A", CurrentAuctionItem.Lot)
+
+        ' Done keeps the list's lot text out of the options.
+        CurrentAuctionList.LotText = "TAG"
+        AnswerNewItem(Sub(Dialog) Dialog.btnOk.PerformClick())
+        Assert.Equal("TAG", CurrentAuctionList.LotText)
+        Assert.Equal("LOT", SBOptions.Text("LotText"))
+
+        ' An empty list takes a new lot after a cancelled one.
+        OpenList()
+        AnswerNewItem(Sub(Dialog) Dialog.DialogResult = DialogResult.Cancel)
+        AnswerNewItem(Sub(Dialog) Dialog.DialogResult = DialogResult.OK)
+        Assert.Equal(1, CurrentAuctionList.AuctionItems.Count)
     End Sub
 
     <Fact>
