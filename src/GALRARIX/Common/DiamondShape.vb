@@ -9,13 +9,10 @@ Friend Class DiamondShape
 
     Private Sub DiamondShape_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim oPath As New Drawing2D.GraphicsPath
-        Dim oBorderPath As New Drawing2D.GraphicsPath()
-        Dim lBorderSize As Long = 3
         Dim oTopEdge As Point
         Dim oRightEdge As Point
         Dim oBottomEdge As Point
         Dim oLeftEdge As Point
-        Dim oPen As Pen
 
         ' For a 50x50 control the vertices are (25,-1), (50,25), (25,50) and (0,25).
         oTopEdge = New Point(Width \ 2, -1)
@@ -32,11 +29,6 @@ Friend Class DiamondShape
         Region = New Region(oPath)
         If oOldRegion IsNot Nothing Then oOldRegion.Dispose()
         oPath.Dispose()
-        oBorderPath.Dispose()
-
-        oPen = New Pen(Color.Black, lBorderSize)
-        oPen.Dispose()
-
 
     End Sub
 
