@@ -32,14 +32,12 @@ Namespace GALRARIX.Common
 				Return mStayOnTop
 			End Get
 			Set(ByVal value As Boolean)
-				Dim bTrue As Boolean = True
-
 				If (mStayOnTop <> value) Then
 					mStayOnTop = value
 					mForm.TopMost = mStayOnTop
 
 					Select Case value
-						Case bTrue
+						Case True
 							If Not MyBG.IsBusy Then MyBG.RunWorkerAsync()
 						Case False
 							MyBG.CancelAsync()
