@@ -168,6 +168,7 @@ Public Class ProgramTests
             AnswerDialog(AddressOf Board.ShowOptions, Sub()
                                                           Options = My.MyProject.Forms.frmOptions
                                                           Options.txtIncrement2.Text = "75"
+                                                          Options.txtIncrement2.Text = "7x5"
                                                           Options.tsBid.Text = "OFFER"
                                                           Options.btnOk.PerformClick()
                                                       End Sub)
@@ -180,6 +181,12 @@ Public Class ProgramTests
                                                           My.MyProject.Forms.frmOptions.btnCancel.PerformClick()
                                                       End Sub)
             Assert.Equal("75", SBOptions.Text("Key Increment Value 2"))
+
+            ' The controller's interval boxes save at once, and keep the last valid text.
+            Controller.txtIncrementInterval3.Text = "20"
+            Controller.txtIncrementInterval3.Text = "2x0"
+            Assert.Equal("20", SBOptions.Text("IncrementInterval3"))
+            Assert.Equal("20", GetSetting("Auction Tote Board", "Text", "IncrementInterval3"))
         Finally
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(Hive, False)
             For Each Value In Saved
